@@ -401,7 +401,7 @@ Public Class FrmDBShuffleEditor
                 If (strSingleCardReading3.Length <= 0) Then SetShuffleCardRecordIntoDB(i, "", "", "", strFillThisPhrase, "", "", "")
                 If (strSingleCardReading4.Length <= 0) Then SetShuffleCardRecordIntoDB(i, "", "", "", "", strFillThisPhrase, "", "")
                 If (strSingleCardReading5.Length <= 0) Then SetShuffleCardRecordIntoDB(i, "", "", "", "", "", strFillThisPhrase, "")
-                If (strSingleCardReading6.Length <= 0) Then SetShuffleCardRecordIntoDB(i, "", strFillThisPhrase, "", "", "", "", strFillThisPhrase)
+                If (strSingleCardReading6.Length <= 0) Then SetShuffleCardRecordIntoDB(i, "", "", "", "", "", "", strFillThisPhrase)
             Else
                 SetShuffleCardRecordIntoDB(i, "", strFillThisPhrase, strFillThisPhrase, strFillThisPhrase, strFillThisPhrase, strFillThisPhrase, strFillThisPhrase)
             End If

@@ -28,8 +28,6 @@ Public Module Module2
     ' From   help of waveOutReset API
     Public Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
 
-    'Determines if the background sounds can even play on sound card
-    Public canPlaySounds As Boolean = True
     ''' <summary>
     ''' Both switches start True, so sound and music are on until
     ''' SetSoundsConfigurationOnApplication applies a saved value.
@@ -75,16 +73,5 @@ Public Module Module2
         End Select
     End Sub
 
-    ''' <summary>
-    ''' Appends one backslash only when it is missing: "C:\Decks" becomes "C:\Decks\", and
-    ''' "C:\Decks\" is unchanged. An empty path becomes "\".
-    ''' </summary>
-    Function AddPathSep(ByVal path As String) As String
-        If Right(path, 1) <> "\" Then
-            AddPathSep = path & "\"
-        Else
-            AddPathSep = path
-        End If
-    End Function
 
 End Module

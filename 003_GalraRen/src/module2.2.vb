@@ -7,7 +7,6 @@ Module Module2
 #Region "Form Windows Variables and Constants"
     'Sound and music settings
 
-    Public canPlaySounds As Boolean = True
     Public canPlayMusic As Boolean = True
     Public isUserLoginCancelled As Boolean = False
 
@@ -339,40 +338,7 @@ Module Module2
         Next
     End Sub
 
-    ''' <summary>
-    ''' FileInfo.Length throws FileNotFoundException when the file does not exist, and there is no
-    ''' catch here. Callers must check first, for example with FileExists.
-    ''' </summary>
-    Function GetFileSize(ByVal MyFilePath As String) As Int64
-        Dim MyFile As New System.IO.FileInfo(MyFilePath)
-        Dim FileSize As Int64 = MyFile.Length
-        GetFileSize = FileSize
-    End Function
 
-    ''' <summary>
-    ''' Does nothing when canPlaySounds is False. Files are looked up in the Sounds subfolder of the
-    ''' path from GetFullAppStartupPath.
-    ''' </summary>
-    Public Sub PlayWavSound(ByVal strWavFilename As String)
-        If canPlaySounds = False Then Exit Sub
-        Dim strApplicationStartupPath As String
-        Dim soundSW As System.Media.SoundPlayer
-        soundSW = New System.Media.SoundPlayer
-        strApplicationStartupPath = GetFullAppStartupPath()
-        Try
-            soundSW.SoundLocation = strApplicationStartupPath & "\Sounds\" & strWavFilename
-            ' Load reads the file synchronously, so a missing or unreadable file raises inside
-            ' this Try. The message box then appears on every call, rather than the failure coming
-            ' later in Play.
-            soundSW.Load()
-            soundSW.Play()
-
-        Catch ex As Exception
-            MsgBox("Error encountered: Can't play the appropirate wav file sound, please verify if the sound files exist in Application path - Sounds folder. To fix the problem, either reinstall WeldaVio Quarodor Oracle or contact me at: support@mail.example", MsgBoxStyle.Exclamation, "Error, sound file cannot be found or is corrupt")
-        End Try
-        soundSW.Dispose()
-
-    End Sub
 
     ''' <summary>
     ''' Dispatches on an exact name, and an unknown name does nothing. Each content-window branch
@@ -701,30 +667,6 @@ Module Module2
         Return strElapsedTime
     End Function
 
-    ''' <summary>
-    ''' A Nothing path throws on Length, while an empty or blank path returns False. Characters
-    ''' invalid in a path make the FileInfo constructor throw. A path naming a folder returns False.
-    ''' </summary>
-    Function FileExists(ByVal FileFullPath As String) As Boolean
-        If FileFullPath.Length <= 0 Then
-            Return False
-        End If
-
-        If Trim(FileFullPath) = "" Then
-            Return False
-        End If
-
-        Dim objFile As System.IO.FileInfo = New System.IO.FileInfo(FileFullPath)
-
-        If objFile.Exists Then
-            FileExists = True
-        Else
-            FileExists = False
-        End If
-
-        objFile = Nothing
-
-    End Function
 
     ''' <summary>
     ''' Returns True when the file already exists and leaves its contents untouched. Otherwise it
@@ -756,23 +698,6 @@ Module Module2
         Return True
     End Function
 
-    ''' <summary>
-    ''' A Nothing path throws on Length. DirectoryInfo.Exists returns False for a path naming a
-    ''' file, and also when the check itself fails, such as for lack of rights.
-    ''' </summary>
-    Function FolderExists(ByVal FolderPath As String) As Boolean
-        If FolderPath.Length <= 0 Then
-            Return False
-        End If
-
-        Dim objDirectory As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(FolderPath)
-        If objDirectory.Exists Then
-            Return True
-        Else
-            Return False
-        End If
-
-    End Function
 
 #End Region
 
