@@ -49,4 +49,15 @@ Module regexfunctions
         End If
         Return False
     End Function
+    Public Function ConvertAllTabsToSpaces(ByVal strText As String) As String
+        ' Each tab becomes four spaces.
+        Return RegExReplace(strText, "\t", "    ")
+    End Function
+    ' True when the regular expression strPattern matches anywhere in strText.
+    Public Function InStringIsMatch(ByVal strText As String, ByVal strPattern As String) As Boolean
+        Return Regex.IsMatch(strText, strPattern)
+    End Function
+    Public Function Regex_CheckForPatternString(ByVal strText As String, ByVal strPattern As String) As Boolean
+        Return Regex.IsMatch(strText, strPattern)
+    End Function
 End Module

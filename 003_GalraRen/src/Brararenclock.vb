@@ -234,7 +234,7 @@ Global.System.ComponentModel.DefaultProperty("Text")> Public Class Symbol
     ''' Custom style draws nothing itself and leaves painting to CustomSymbolPainting handlers.
     ''' OnElementPainted is raised after either path.
     ''' </summary>
-    Friend Sub Paint(ByVal e As PaintEventArgs)
+    Friend Sub Paint(ByVal e As System.Windows.Forms.PaintEventArgs)
         If Visible Then
             Dim tmpPaintEventArgs As PaintEventArgs
             Dim pointToDraw As PointF

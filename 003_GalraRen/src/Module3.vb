@@ -103,4 +103,26 @@ Module Module3
 
     End Sub
 
+    ''' <summary>
+    ''' Disposes every control still on the form. Callers may have disposed some already, so a copy
+    ''' of the collection is walked.
+    ''' </summary>
+    Public Sub DisposeAllFormControls(ByVal frm As System.Windows.Forms.Form)
+        Dim allControls(frm.Controls.Count - 1) As System.Windows.Forms.Control
+        frm.Controls.CopyTo(allControls, 0)
+        For Each ctl As System.Windows.Forms.Control In allControls
+            ctl.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A byte count as readable text: 512 gives "512 Bytes", 1536 gives "1.5 KB", 5242880 gives "5 MB".
+    ''' </summary>
+    Public Function SetBytes(ByVal dblBytes As Double) As String
+        If dblBytes >= 1073741824 Then Return Format(dblBytes / 1073741824, "0.##") & " GB"
+        If dblBytes >= 1048576 Then Return Format(dblBytes / 1048576, "0.##") & " MB"
+        If dblBytes >= 1024 Then Return Format(dblBytes / 1024, "0.##") & " KB"
+        Return dblBytes & " Bytes"
+    End Function
+
 End Module

@@ -102,7 +102,7 @@ Public Class OutlookBar
         Return m_Buttons(index)
     End Function
 
-    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
         If Width <= 0 Then Exit Sub
         Dim g As Graphics = e.Graphics
@@ -133,7 +133,7 @@ Public Class OutlookBar
         Next
     End Sub
 
-    Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
+    Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseMove(e)
         Dim btn As OutlookBarButton = ButtonAt(e.Location)
         If btn IsNot m_Hovering Then
@@ -150,7 +150,7 @@ Public Class OutlookBar
         End If
     End Sub
 
-    Protected Overrides Sub OnMouseClick(ByVal e As MouseEventArgs)
+    Protected Overrides Sub OnMouseClick(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseClick(e)
         If e.Button <> MouseButtons.Left Then Exit Sub
         Dim btn As OutlookBarButton = ButtonAt(e.Location)

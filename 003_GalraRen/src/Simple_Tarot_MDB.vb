@@ -667,7 +667,7 @@ Module Simple_Tarot_MDB
         Dim strSQL1 As String
         ' Single quotes are doubled so a condition containing an apostrophe stays inside the SQL
         ' literal. For example, Don't becomes 'Don''t'.
-        strSQL1 = "SELECT COUNT(*) as record_count FROM tblMorningReading WHERE DAYCONDITION = '" & Replace(strDayCondition, "'", "''") & "';"
+        strSQL1 = "SELECT COUNT(*) as record_count FROM tblMorningReading WHERE DAYCONDITION = '" & Strings.Replace(strDayCondition, "'", "''") & "';"
 
         Dim iNumRecords As Integer = 0
         Try
@@ -697,7 +697,7 @@ Module Simple_Tarot_MDB
 
         rst2.Close()
 
-        strSQL1 = "SELECT * FROM tblMorningReading WHERE DAYCONDITION = '" & Replace(strDayCondition, "'", "''") & "';"
+        strSQL1 = "SELECT * FROM tblMorningReading WHERE DAYCONDITION = '" & Strings.Replace(strDayCondition, "'", "''") & "';"
         Dim rst As New ADODB.Recordset
 
         Try
@@ -772,7 +772,7 @@ Module Simple_Tarot_MDB
         ' NOW LETS GET THE NUMBER OF RECORDS AVAILABLE IN THE DATABASE WITH THAT DAYCONDITION
 
         Try
-            rstMstRecordset = cn.Execute("SELECT COUNT(*) as totalrecords FROM tblMorningReading WHERE DAYCONDITION='" & Replace(strDayCondition, "'", "''") & "';")
+            rstMstRecordset = cn.Execute("SELECT COUNT(*) as totalrecords FROM tblMorningReading WHERE DAYCONDITION='" & Strings.Replace(strDayCondition, "'", "''") & "';")
         Catch ex As Exception
             cn.Close()
 
@@ -817,7 +817,7 @@ Module Simple_Tarot_MDB
 
         Try
 
-            rstMstRecordset = cn.Execute("SELECT * FROM tblMorningReading WHERE DAYCONDITION='" & Replace(strDayCondition, "'", "''") & "' AND DAYCONDITIONINDEX=" & iRand & ";")
+            rstMstRecordset = cn.Execute("SELECT * FROM tblMorningReading WHERE DAYCONDITION='" & Strings.Replace(strDayCondition, "'", "''") & "' AND DAYCONDITIONINDEX=" & iRand & ";")
 
         Catch ex As Exception
             cn.Close()

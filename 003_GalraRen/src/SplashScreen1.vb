@@ -49,6 +49,9 @@ Public NotInheritable Class SplashScreen1
 
     Private Sub CloseOnOwnThread()
         If Not Me.IsDisposed Then Me.Close()
+        ' Mono ignores Close while a modal dialog (the login) disables this window; the
+        ' framework itself removes the splash with Dispose, so finish the same way.
+        If Not Me.IsDisposed Then Me.Dispose()
     End Sub
 
     ' The framework disposes the splash without closing it, so both ends clear the flag.

@@ -51,7 +51,17 @@ Module TarotHistoryFunctions
     Private Function SqlText(ByVal strValue As String) As String
         ' Doubling each single quote keeps the value inside its SQL quotes. For example, it's
         ' becomes it''s.
-        Return Replace(strValue, "'", "''")
+        Return Strings.Replace(strValue, "'", "''")
+    End Function
+
+    ' The history text is stored inside an SQL text literal, so it goes in as Base64 of its UTF-8
+    ' bytes; Decode gives the original text back.
+    Public Function Encode(ByVal strData As String) As String
+        Return EncodeToBase64StringMSDN(Text.Encoding.UTF8.GetBytes(strData))
+    End Function
+
+    Public Function Decode(ByVal strData As String) As String
+        Return Text.Encoding.UTF8.GetString(DecodeBase64StringMSDN(strData))
     End Function
 
     '----------------------------------------------------------------------------
@@ -468,7 +478,7 @@ Module TarotHistoryFunctions
         End Try
 
         'THE MD5HASH IS NEEDED TO SEARCH FOR THE REQUIRED FIELD AND VERIFY UNIQUENESS
-        Dim strMD5Hash As String = MD5CalcString(strHistoryData)
+        Dim strMD5Hash As String = GetMD5HashDataFromCommonString(strHistoryData)
 
         '--------------------------SQL STATEMENT------------------
         Dim sqlstring As String = "INSERT INTO tblTarotHistory (UserName, UserRecordNumber, TarotHistoryTime, TarotHistoryDate, UserHistoryData, HistoryDataMD5Hash) " & _

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On 
 
-Imports System.String
 Imports System.Decimal
 Imports System.Double
 Imports System.Drawing.Printing

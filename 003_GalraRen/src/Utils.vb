@@ -229,3 +229,55 @@ Class WaitCursor
 	End Sub
 
 End Class 'WaitCursor
+
+''' <summary>
+''' Reads single entries of a zipped tarot deck without extracting it. Entry names are matched
+''' ignoring case.
+''' </summary>
+Module ZipDeckFunctions
+
+	' The entry's image, or Nothing when the archive or the entry is missing or not an image.
+	Public Function UnzipBitmapFromZipArchiveToMemory(ByVal strZipPath As String, ByVal strEntryName As String) As Bitmap
+		Try
+			Using zf As New ZipFile(strZipPath)
+				Dim iEntry As Long = zf.FindEntry(strEntryName, True)
+				If iEntry < 0 Then Return Nothing
+				' The Bitmap keeps reading its stream, so the bytes go to a stream of its own.
+				Dim ms As New MemoryStream()
+				zf.GetInputStream(iEntry).CopyTo(ms)
+				Return New Bitmap(ms)
+			End Using
+		Catch ex As Exception
+			Return Nothing
+		End Try
+	End Function
+
+	' The first line of the archive's decktitle.txt, or "" when there is none.
+	Public Function UnzipDeckTitleFileFromZipArchive(ByVal strZipPath As String) As String
+		Try
+			Using zf As New ZipFile(strZipPath)
+				Dim iEntry As Long = zf.FindEntry(mytarotdecktitlefile, True)
+				If iEntry < 0 Then Return ""
+				Using sr As New StreamReader(zf.GetInputStream(iEntry))
+					Dim strTitle As String = sr.ReadLine()
+					If strTitle Is Nothing Then Return ""
+					Return strTitle.Trim()
+				End Using
+			End Using
+		Catch ex As Exception
+			Return ""
+		End Try
+	End Function
+
+	' True when the file opens as a zip archive whose entries all pass their checks.
+	Public Function IsValidZipFile(ByVal strPath As String) As Boolean
+		Try
+			Using zf As New ZipFile(strPath)
+				Return zf.TestArchive(True)
+			End Using
+		Catch ex As Exception
+			Return False
+		End Try
+	End Function
+
+End Module
