@@ -10,7 +10,7 @@ Module Module3
     ''' The program's own folder, with a trailing separator.
     ''' </summary>
     Public Function GetFullAppStartupPath() As String
-        Return AddPathSep(System.Windows.Forms.Application.StartupPath)
+        Return AddPathSep(AppDomain.CurrentDomain.BaseDirectory)
     End Function
 
     ''' <summary>

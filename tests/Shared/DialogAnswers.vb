@@ -6,18 +6,19 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Answers the modal dialogs (message boxes, input boxes, file dialogs) that a job opens on the
 ''' test's thread, in order. An answer naming a button of the dialog clicks it; any other answer is
-''' typed into the dialog's text box and accepted. A dialog with no answer left is accepted.
+''' typed into the dialog's text box and accepted; an Action(Of Form) answer is run on the dialog.
+''' A dialog with no answer left is accepted.
 ''' Every dialog's caption and message are kept in Seen.
 ''' </summary>
 Public Class DialogAnswers
     Implements IDisposable
 
-    Private ReadOnly answers As New Queue(Of String)
+    Private ReadOnly answers As New Queue(Of Object)
     Private WithEvents timerAnswer As New Timer With {.Interval = 50}
     Public ReadOnly Seen As New List(Of String)
 
-    Public Sub New(ByVal ParamArray texts() As String)
-        For Each t As String In texts
+    Public Sub New(ByVal ParamArray texts() As Object)
+        For Each t As Object In texts
             answers.Enqueue(t)
         Next
         timerAnswer.Start()
@@ -31,7 +32,12 @@ Public Class DialogAnswers
         For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
             Dim message As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Seen.Add(f.Text & ": " & If(message Is Nothing, String.Join(" ", AllControls(f).OfType(Of Label)().Select(Function(l) l.Text)), CStr(message.GetValue(f))))
-            Dim answer As String = If(answers.Count > 0, answers.Dequeue(), "")
+            Dim next_ As Object = If(answers.Count > 0, answers.Dequeue(), "")
+            If TypeOf next_ Is Action(Of Form) Then
+                CType(next_, Action(Of Form))(f)
+                Continue For
+            End If
+            Dim answer As String = CStr(next_)
             Dim buttons As List(Of Button) = AllControls(f).OfType(Of Button)().Where(Function(b) b.Visible).ToList()
             Dim chosen As Button = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer)
             If chosen Is Nothing Then

@@ -1,0 +1,150 @@
+Imports GalraRen
+
+''' <summary>
+''' GalraRen's start-up jobs: the database it connects to, the login, its settings file, the
+''' history store and the navigation between windows.
+''' </summary>
+Public Class CoreTests
+
+    <Fact>
+    Public Sub ConnectsToTheChosenOrTheDefaultDatabase()
+        Using s As New TestSession()
+            Assert.Contains("Data Source='" & s.DbPath & "'", connectionstring)
+            Dim template As String = GetFullAppStartupPath() & GlobalMDBFileName
+
+            ' A chosen file that is not a database is forgotten, and the default one is used.
+            Dim bad As String = Path.Combine(s.Dir, "bad.mdb")
+            File.WriteAllText(bad, "not a database")
+            WriteTarotDBSettingToIniFile(bad)
+            Using dialogs As New DialogAnswers()
+                Assert.Equal(1, InitializeMDBConnectionString())
+            End Using
+            Assert.Contains("Data Source='" & template & "'", connectionstring)
+            Dim chosen As String = "unread"
+            ReadSelectedTarotDBFilenameFromIniFile(chosen)
+            Assert.Equal("", chosen)
+
+            ' Without a usable default database: -1 when it is missing, -2 when it is invalid.
+            File.Move(template, template & ".keep")
+            Try
+                Assert.Equal(-1, InitializeMDBConnectionString())
+                Assert.Equal("", connectionstring)
+                File.WriteAllText(template, "not a database")
+                Using dialogs As New DialogAnswers()
+                    Assert.Equal(-2, InitializeMDBConnectionString())
+                End Using
+            Finally
+                File.Delete(template)
+                File.Move(template & ".keep", template)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoginCreatesAndChecksAccounts()
+        Using s As New TestSession()
+            Dim login As New FrmUserLogin()
+            login.Show()
+            login.TextBoxUserName.Text = " alice "
+            login.TextBoxPassword.Text = "secret"
+            Using dialogs As New DialogAnswers()
+                login.ButtonLogin.PerformClick()
+                Assert.Contains("Wrong user name or password", dialogs.Seen.Single())
+            End Using
+            login.ButtonCreateAccount.PerformClick()
+            Assert.True(login.IsDisposed)
+            Assert.Equal("alice", strActiveUserName)
+            Assert.False(isUserLoginCancelled)
+
+            login = New FrmUserLogin()
+            login.Show()
+            login.TextBoxUserName.Text = "alice"
+            Using dialogs As New DialogAnswers()
+                login.TextBoxPassword.Text = ""
+                login.ButtonLogin.PerformClick()
+                login.TextBoxPassword.Text = "wrong"
+                login.ButtonLogin.PerformClick()
+                login.TextBoxPassword.Text = "other"
+                login.ButtonCreateAccount.PerformClick()
+                Assert.Equal(3, dialogs.Seen.Count)
+                Assert.Contains("enter a password", dialogs.Seen(0))
+                Assert.Contains("Wrong user name or password", dialogs.Seen(1))
+                Assert.Contains("already taken", dialogs.Seen(2))
+            End Using
+            Assert.Equal(1L, s.Sql("SELECT COUNT(*) FROM tblUsers"))
+            login.TextBoxPassword.Text = "secret"
+            login.ButtonLogin.PerformClick()
+            Assert.True(isUserLoggedOn)
+
+            login = New FrmUserLogin()
+            login.Show()
+            login.ButtonCancel.PerformClick()
+            Assert.True(isUserLoginCancelled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreWrittenAndReadBack()
+        Using s As New TestSession()
+            WriteSelectedTarotDeckToIniFile("My deck", "my deck folder")
+            WriteSoundsEnabledConfigToIniFile("False")
+            WriteMusicEnabledConfigToIniFile("True")
+            Dim title As String = "", folder As String = "", db As String = ""
+            Assert.Equal(1, ReadSelectedTarotDeckFromIniFile(title, folder))
+            ReadSelectedTarotDBFilenameFromIniFile(db)
+            Assert.Equal({"My deck", "my deck folder", s.DbPath}, {title, folder, db})
+
+            canPlaySounds = True
+            canPlayMusic = False
+            SetSoundsConfigurationOnApplication()
+            Assert.False(canPlaySounds)
+            Assert.True(canPlayMusic)
+            canPlaySounds = True
+            canPlayMusic = True
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HistoryIsSavedListedOpenedAndDeleted()
+        Using s As New TestSession()
+            Dim reading As String = "The Tower – it's a sudden change"
+            Assert.Equal(1, CreateNewTarotHistoryRecordInDB("tester", reading, 1, "10:00", "01-01-2026"))
+            ' The same reading again is recognised by its MD5 hash and not stored twice.
+            Assert.Equal(0, CreateNewTarotHistoryRecordInDB("tester", reading, 2, "10:01", "01-01-2026"))
+            Assert.Equal(1, CountUserTarotHistoryRecords("tester"))
+
+            Dim hash As String = FetchUserHistoryFieldRowsFromDB("tester", "HistoryDataMD5Hash")(0)
+            Assert.Matches("^[0-9a-f]{32}$", hash)
+            Assert.Equal(reading, FetchUserHistoryRecordFromDB("tester", hash))
+
+            DeleteRecordWithUserNameAndMD5Hash("tester", hash)
+            Assert.Equal(0, CountUserTarotHistoryRecords("tester"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NavigationOpensAndDisposesWindows()
+        Using s As New TestSession()
+            Dim fillLogin As Action(Of Form) =
+                Sub(f)
+                    Dim login As FrmUserLogin = CType(f, FrmUserLogin)
+                    login.TextBoxUserName.Text = "bob"
+                    login.TextBoxPassword.Text = "pw"
+                    login.ButtonCreateAccount.PerformClick()
+                End Sub
+            Using dialogs As New DialogAnswers(fillLogin)
+                GalraRen.My.MyProject.Forms.FrmNavigate.Show()
+                Application.DoEvents()
+            End Using
+            Assert.Equal("Logged on User: <bob>", GalraRen.My.MyProject.Forms.FrmNavigate.TextBox1.Text)
+
+            NavigateToForm("FrmMorning")
+            Assert.True(IsMorningWindowOpened)
+            Dim morning As FrmMorning = TmpFrmMorningWindow
+            Assert.True(morning.Visible)
+            NavigateToForm("Dispose All")
+            Assert.False(IsMorningWindowOpened)
+            Assert.True(morning.IsDisposed)
+        End Using
+    End Sub
+End Class
