@@ -199,4 +199,32 @@ Partial Public Class Center
             Me._basePath.CloseAllFigures()
         End If
     End Sub
+
+    Private Sub ToStar8()
+        Me._basePath.Reset()
+        Dim rad As Single = Me.Radius
+        ' Sixteen corners, every second one at half the radius; the first points to twelve o'clock.
+        If Not (rad = 0.0F) Then
+            Dim points(15) As PointF
+            For i As Integer = 0 To 15
+                points(i) = Clock.GetPoint(Me.PivotalPoint, Math.PI / 2 + i * Math.PI / 8, If(i Mod 2 = 0, rad, rad / 2))
+            Next i
+            Me._basePath.AddPolygon(points)
+            Me._basePath.CloseAllFigures()
+        End If
+    End Sub
+
+    Private Sub ToOctagon()
+        Me._basePath.Reset()
+        Dim rad As Single = Me.Radius
+        ' Eight corners on the circle of the radius, turned by half a step so the top edge is flat.
+        If Not (rad = 0.0F) Then
+            Dim points(7) As PointF
+            For i As Integer = 0 To 7
+                points(i) = Clock.GetPoint(Me.PivotalPoint, Math.PI / 8 + i * Math.PI / 4, rad)
+            Next i
+            Me._basePath.AddPolygon(points)
+            Me._basePath.CloseAllFigures()
+        End If
+    End Sub
 End Class

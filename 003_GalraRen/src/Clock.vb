@@ -558,6 +558,14 @@ Public Partial Class Clock
         End If
     End Sub
 
+    Private Sub SetClockRectangle()
+        ' The clock is the largest square at the top left of the client area, e.g. 200 x 150
+        ' gives (0, 0, 150, 150) and radius 75.
+        Dim d As Single = Math.Min(Me.ClientSize.Width, Me.ClientSize.Height)
+        _rect = New RectangleF(0, 0, d, d)
+        _radius = d / 2
+    End Sub
+
     Private Sub SetClockRegion()
         ' A round border clips the control to an ellipse, so the corners show the parent. The
         ' ellipse starts one pixel left of and above the rectangle but keeps its right and bottom
