@@ -5,36 +5,6 @@ Imports System.Drawing.Drawing2D
 ' their callers use, so that GalraRen builds meanwhile. Each entry names the issue that writes it;
 ' that issue deletes the entry, and this file goes when it is empty. Nothing here counts as done.
 
-' Issue "Spread: the Tarot viewer window, the reading window, the daily card"
-Public Class FrmTarotViewer
-    Inherits Form
-    Friend ToolStripStatusLabel1 As New ToolStripStatusLabel
-    Friend ToolStripStatusLabel2 As New ToolStripStatusLabel
-    Friend ToolStripStatusLabel3 As New ToolStripStatusLabel
-    Public Sub AllLinkLabelsLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
-    End Sub
-    Public Sub CloseTarotViewerWindow()
-    End Sub
-End Class
-
-' Issue "Spread: the Tarot viewer window, the reading window, the daily card"
-Partial Public Class FormTarotViewerStuff
-    Public Sub initializeRandomTarotDeck(ByVal parentForm As Form)
-    End Sub
-    Public Sub initializeSequentialTarotDeck(ByVal parentForm As Form)
-    End Sub
-End Class
-
-' Issue "Spread: the Tarot viewer window, the reading window, the daily card"
-Public Class FrmTarotTell
-    Inherits Form
-End Class
-
-' Issue "Spread: the Tarot viewer window, the reading window, the daily card"
-Public Class FrmCardFullWindow
-    Inherits Form
-End Class
-
 ' Issue "GalraRen's existing windows do their jobs"
 Public Class FrmCardLargeView
     Inherits Form
