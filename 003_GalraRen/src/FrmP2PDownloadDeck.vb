@@ -270,7 +270,9 @@ Public Class FrmP2PDownloadDeck
 
 
         If intRead > 0 Then
-            totalDownloadSize = System.Text.Encoding.Default.GetString(recvByteBuffer)
+            ' The unread tail of the buffer is NUL bytes; they are trimmed so that the not-found
+            ' marker compares equal below.
+            totalDownloadSize = System.Text.Encoding.Default.GetString(recvByteBuffer).TrimEnd(vbNullChar)
         Else
             '' error
             Me.Invoke(addLogLineColoredDel, New Object() {"Error: Unable to retrieve Total Download Size element. Aborting, retry.", Color.Red})

@@ -193,9 +193,10 @@ Public Class FrmP2PExchange
         boolAbortFileServer = False
 
         Try
-            ' Binds the listener to the first address resolved for IPAddress.Any on myDefaultPort.
+            ' Binds the listener to IPAddress.Any, every address of this machine, on myDefaultPort
+            ' (resolving "0.0.0.0" gives 127.0.0.1 under Mono, which other peers cannot reach).
             ' A failure here usually means the port is taken.
-            myIPAddress = System.Net.Dns.Resolve(System.Net.IPAddress.Any.ToString).AddressList(0)
+            myIPAddress = System.Net.IPAddress.Any
             myIPEndPoint = New System.Net.IPEndPoint(myIPAddress, myDefaultPort)
             myFileServer = New System.Net.Sockets.TcpListener(myIPEndPoint)
             myFileServer.Start()
@@ -541,8 +542,9 @@ DisconnectExchange:
         Dim targetSplitLen As Long = 0
         ' Math.Round rounds halves to even, so for a length of 2500 and a split size of 1000, 2.5
         ' gives 2. The splitting loop below still runs 0 To 2, three passes, and the third pass
-        ' takes the last 500 characters. The same value is the divisor of the upload percentage.
-        Dim totalTCPSendChunks As Long = Math.Round(strData.Length / intSplitSize) 'Total dataLen / SplitLen = pieces.
+        ' takes the last 500 characters. The same value is the divisor of the upload percentage,
+        ' so it is at least 1: a message under half a split size would otherwise round to 0.
+        Dim totalTCPSendChunks As Long = Math.Max(1, Math.Round(strData.Length / intSplitSize)) 'Total dataLen / SplitLen = pieces.
         Dim myArrayTcpDataChunks As New ArrayList
 
         ' A message no longer than one split size is sent as a single chunk without entering the

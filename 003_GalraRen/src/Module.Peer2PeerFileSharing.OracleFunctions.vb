@@ -58,12 +58,12 @@ Module modp2pfunctions1
         End If
     End Function
     ''' <summary>
-    ''' Reachability is judged by a single ICMP echo only. A network that blocks ping reports no
-    ''' connection even when HTTP works.
+    ''' Reachability is judged by a single ICMP echo only, to the host named in configuration.ini
+    ''' (google.com by default). A network that blocks ping reports no connection even when HTTP works.
     ''' </summary>
     Public Function IsConnectedToInternet() As Boolean
         Try
-            If VerifyDomainExists("google.com") = True Then
+            If VerifyDomainExists(ReadInternetCheckHostFromIniFile()) = True Then
                 Return True
             Else
                 Return False
