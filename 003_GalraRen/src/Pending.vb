@@ -56,34 +56,6 @@ Public Class RichTextBoxEx
     End Sub
 End Class
 
-' Issue "Shuffle, Oracle, Email and Update windows"
-Public Class FrmTarotShuffle
-    Inherits Form
-    Public Sub CloseShuffleWindow()
-    End Sub
-End Class
-
-' Issue "Shuffle, Oracle, Email and Update windows"
-Public Class FrmOracleAnswers
-    Inherits Form
-    Public Sub CloseOracleAnswersWindow()
-    End Sub
-End Class
-
-' Issue "Shuffle, Oracle, Email and Update windows"
-Public Class FrmEmailMe
-    Inherits Form
-    Public Sub CloseEmailMeWindow()
-    End Sub
-End Class
-
-' Issue "Shuffle, Oracle, Email and Update windows"
-Public Class FrmUpdateQuarodor
-    Inherits Form
-    Public Sub CloseUpdateQuarodorWindow()
-    End Sub
-End Class
-
 ' Issue "The analog Clock control draws and runs"
 Public Class Element
     Public Event PropertyChanged As PropertyChangedEventHandler

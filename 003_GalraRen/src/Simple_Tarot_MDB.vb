@@ -145,7 +145,7 @@ Module Simple_Tarot_MDB
         End Try
 
 
-        CardNumber = CInt(Random(1, 6))
+        CardNumber = CInt(Random(1, 7))
 
         Dim strCardTitle As String = ""
         Try

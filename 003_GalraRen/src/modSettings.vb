@@ -15,6 +15,9 @@ Module modSettings
     Public strSoundsSection As String = "Sounds Configuration"
     Public strEnableSoundsIniKey As String = "EnableSounds"
     Public strEnableMusicIniKey As String = "EnableMusic"
+    Public strEmailSection As String = "Email Configuration"
+    Public strSmtpServerIniKey As String = "SmtpServer"
+    Public strSmtpPortIniKey As String = "SmtpPort"
     'Quarodor Oracle does NOT have a settings for this but I need it:
     Public strTarotDeckIniSection As String = "Tarot Deck Configuration"
     ''' <summary>
@@ -220,6 +223,48 @@ Module modSettings
 
         outSoundsEnabled = outSounds
         outMusicEnabled = outMusic
+
+        Return 1
+    End Function
+
+    ''' <summary>
+    ''' The SMTP server and port the e-mail window sends through. A missing section or key gives
+    ''' "localhost" and "25". Returns 0 when the section is missing, otherwise 1.
+    ''' </summary>
+    Public Function ReadEmailSettingsFromIniFile(ByRef outSmtpServer As String, ByRef outSmtpPort As String) As Integer
+        Dim strAppPath As String = ""
+        strAppPath = TarotDecks.myAppPath
+        Dim strIniFile As String = AddPathSep(strAppPath) & strDefaultIniFilename
+
+        Dim objSettings As INIFile
+        objSettings = New INIFile
+        objSettings.LoadINI(strIniFile)
+
+        outSmtpServer = "localhost"
+        outSmtpPort = "25"
+
+        Dim objSection As INIFile.INISection
+
+        objSection = objSettings.GetSection(strEmailSection)
+        If objSection Is Nothing = True Then
+            Return 0
+        End If
+
+        Dim objKey As INIFile.INISection.INIKey
+        objKey = objSection.GetKey(strSmtpServerIniKey)
+        If objKey Is Nothing = False Then
+            outSmtpServer = objKey.value
+        End If
+        objKey = Nothing
+
+        objKey = objSection.GetKey(strSmtpPortIniKey)
+        If objKey Is Nothing = False Then
+            outSmtpPort = objKey.value
+        End If
+        objKey = Nothing
+
+        objSection = Nothing
+        objSettings = Nothing
 
         Return 1
     End Function
