@@ -7,12 +7,13 @@ Public Class FrmNavigate
     ''' <summary>
     ''' Closing the sidebar ends the whole program: every feature window is disposed first, then the
     ''' application exits. Application.Exit raises FormClosing on this form again, so "Dispose All"
-    ''' can run twice and has to tolerate repeated calls.
+    ''' can run twice and has to tolerate repeated calls. Mono's Application.Exit does not guard
+    ''' against being called again from there, so that closing does not call it once more.
     ''' </summary>
     Private Sub FrmNavigate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         NavigateToForm("Dispose All")
 
-        System.Windows.Forms.Application.Exit()
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then System.Windows.Forms.Application.Exit()
     End Sub
 
     Public Sub OpenFileReaderWindowForHistoryDisplay()

@@ -401,7 +401,7 @@ Public Class FrmSettings
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ''importing newly acquired tarot decks, mimic the existing zip file method in quarodor web navigator
         If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
-            If OpenFileDialog1.FileNames.Length > 0 Then
+            If OpenFileDialog1.FileNames.Length > 1 Then
                 Dim strvar As String
                 ' One progress step per selected file. For example, 3 zip files give Maximum 3 and
                 ' three Increment(1) calls.
@@ -496,7 +496,9 @@ Public Class FrmSettings
     End Sub
 
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
-        Call CloseSettingsWindow()
+        ' Close, not a bare Dispose, ends the modal dialog so that Mono enables the other windows
+        ' again; FormClosing then runs CloseSettingsWindow.
+        Close()
     End Sub
 
     Public Sub UncheckAllDecks()

@@ -149,14 +149,17 @@ Partial Public Class FrmTarotFileReader
         Dim PaperSizeChoice As System.Drawing.Printing.PaperSize
         Dim i As Integer
         ' If the printer lists several A4 entries, the last one wins. If it lists none, the
-        ' printer's default size is kept.
-        For i = 0 To PrintDocument1.PrinterSettings.PaperSizes.Count - 1
-            If PrintDocument1.PrinterSettings.PaperSizes(i).Kind = Printing.PaperKind.A4 Then
-                PaperSizeChoice = PrintDocument1.PrinterSettings.PaperSizes(i)
-                PrintDocument1.DefaultPageSettings.PaperSize = PaperSizeChoice
-                PageSetupDialog1.PageSettings.PaperSize = PaperSizeChoice
-            End If
-        Next
+        ' printer's default size is kept. With no printer at all, PaperSizes throws
+        ' InvalidPrinterException, so there is nothing to choose.
+        If PrintDocument1.PrinterSettings.IsValid Then
+            For i = 0 To PrintDocument1.PrinterSettings.PaperSizes.Count - 1
+                If PrintDocument1.PrinterSettings.PaperSizes(i).Kind = Printing.PaperKind.A4 Then
+                    PaperSizeChoice = PrintDocument1.PrinterSettings.PaperSizes(i)
+                    PrintDocument1.DefaultPageSettings.PaperSize = PaperSizeChoice
+                    PageSetupDialog1.PageSettings.PaperSize = PaperSizeChoice
+                End If
+            Next
+        End If
         ' Puts the caret at the start and then gives the box focus.
         RichTextBox1.Select(0, 0)
         RichTextBox1.Select()

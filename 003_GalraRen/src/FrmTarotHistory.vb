@@ -110,7 +110,9 @@ Public Class FrmTarotHistory
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Button7.Click
-        CloseFrmTarotHistoryWindow()
+        ' Close, not a bare Dispose, ends the modal dialog so that Mono enables the other windows
+        ' again; FormClosing then runs CloseFrmTarotHistoryWindow.
+        Close()
     End Sub
 
     Private Sub VirtualObjectListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -167,7 +169,7 @@ Public Class FrmTarotHistory
             ' Both values are read before the window closes, because closing disposes ListView1.
             strActiveMD5Hash = ListView1.CheckedItems(0).SubItems(2).Text
             strActiveUserName = ListView1.CheckedItems(0).SubItems(0).Text
-            CloseFrmTarotHistoryWindow()
+            Close()
             Call TarotHistoryFunctions.LoadTarotHistoryIntoTextReader(strActiveUserName, strActiveMD5Hash)
         End If
     End Sub

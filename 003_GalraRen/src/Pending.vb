@@ -35,27 +35,6 @@ Public Class FrmCardFullWindow
     Inherits Form
 End Class
 
-' Issue "GalraRen's existing windows do their jobs"
-Public Class FrmCardLargeView
-    Inherits Form
-End Class
-
-' Issue "GalraRen's existing windows do their jobs"
-Module PendingCardLargeView
-    Public Sub ShowCardImageInLargeViewForm(ByVal iCardNumber As Integer)
-    End Sub
-End Module
-
-' Issue "GalraRen's existing windows do their jobs"
-Public Class RichTextBoxEx
-    Inherits RichTextBox
-    Public Function FormatRange(ByVal measureOnly As Boolean, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal charFrom As Integer, ByVal charTo As Integer) As Integer
-        Return charTo
-    End Function
-    Public Sub FormatRangeDone()
-    End Sub
-End Class
-
 ' Issue "Shuffle, Oracle, Email and Update windows"
 Public Class FrmTarotShuffle
     Inherits Form

@@ -160,10 +160,9 @@ Public Class TarotCardsPrint
 
             ev.Graphics.DrawString(Mid(arrayCardTexts(intCurrentCard), UpgradeZeros(g)), Font, Brushes.Black, rectCardPressPrint, fmt)
 
-            g += intCharsFitted
             ' g becomes the 1-based Mid start of the next unprinted character; e.g. 300 characters
-            ' fitted on the first page gives g = 301.
-            g = g + 1
+            ' fitted on the first page gives g = 301, and 200 more on the next page g = 501.
+            g = UpgradeZeros(g) + intCharsFitted
 
             If g < arrayCardTexts(intCurrentCard).Length Then
                 ev.HasMorePages = True

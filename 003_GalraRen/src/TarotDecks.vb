@@ -85,6 +85,8 @@ Module TarotDecks
         Dim strDeckCoverFilePath As String
         Dim folderpath As String = GetTarotDeckBaseFolder()
         Dim strChosenTarotDeckfolder As String = ""
+        ' Names ignore case, so this local hides the module's strChosenTarotDeckTitle; the module
+        ' field is reached below as TarotDecks.strChosenTarotDeckTitle.
         Dim strChosenTarotDecktitle As String = ""
 
 
@@ -92,13 +94,13 @@ Module TarotDecks
             ' A half-set choice, where either the folder name or the title is empty, counts as no
             ' choice at all.
             If strChosenTarotDeckFolderName.Length <= 0 Then isTarotDeckChosen = False
-            If strChosenTarotDeckTitle.Length <= 0 Then
+            If TarotDecks.strChosenTarotDeckTitle.Length <= 0 Then
                 isTarotDeckChosen = False
             End If
         End If
         If isTarotDeckChosen = True Then
             strChosenTarotDeckfolder = folderpath & strChosenTarotDeckFolderName
-            strChosenTarotDecktitle = strChosenTarotDeckTitle
+            strChosenTarotDecktitle = TarotDecks.strChosenTarotDeckTitle
 
             strChosenTarotDeckfolder = AddPathSep(strChosenTarotDeckfolder)
         End If
@@ -114,7 +116,7 @@ Module TarotDecks
             ' calls go straight to the default. Nothing is written back to the ini file here.
             If isTarotDeckChosen Then
                 strChosenTarotDeckFolderName = ""
-                strChosenTarotDeckTitle = ""
+                TarotDecks.strChosenTarotDeckTitle = ""
                 isTarotDeckChosen = False
             End If
             strDeckCoverFilePath = ""
@@ -508,9 +510,8 @@ Module TarotDecks
         folderpath = folderpath & strDeckFolderName
         folderpath = AddPathSep(folderpath)
 
-        ' Success here needs DeleteDirectory to return more than 1; anything lower is reported as
-        ' -1.
-        If DeleteDirectory(folderpath) <= 1 Then
+        ' DeleteDirectory returns 1 on success; anything lower is reported as -1.
+        If DeleteDirectory(folderpath) < 1 Then
             Return -1
         End If
 
