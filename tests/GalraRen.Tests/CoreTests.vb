@@ -99,7 +99,7 @@ Public Class CoreTests
             SetSoundsConfigurationOnApplication()
             Assert.False(canPlaySounds)
             Assert.True(canPlayMusic)
-            canPlaySounds = True
+            canPlaySounds = False
             canPlayMusic = True
         End Using
     End Sub

@@ -14,7 +14,6 @@ Public Class ShuffleOracleEmailUpdateTests
     Public Sub ShuffleDrawsACardWithAnyOfItsSixReadings()
         Using s As New TestSession()
             s.Sql("UPDATE tblTarotShuffle SET SHORTREADING1='r1 '||CARDNAME, SHORTREADING2='r2 '||CARDNAME, SHORTREADING3='r3 '||CARDNAME, SHORTREADING4='r4 '||CARDNAME, SHORTREADING5='r5 '||CARDNAME, SHORTREADING6='r6 '||CARDNAME")
-            canPlaySounds = False ' no shuffle sound for the many draws below
             Dim shuffle As New FrmTarotShuffle()
             shuffle.Show()
             Dim readings As New HashSet(Of String)
@@ -26,7 +25,6 @@ Public Class ShuffleOracleEmailUpdateTests
                 readings.Add(m.Groups(2).Value)
                 If readings.Count = 6 Then Exit For
             Next
-            canPlaySounds = True
             Assert.Equal(6, readings.Count)
 
             ' Closed as Settings closes it before deleting a deck: the card images are released.

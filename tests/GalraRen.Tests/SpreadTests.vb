@@ -11,13 +11,11 @@ Public Class SpreadTests
     Implements IDisposable
 
     Public Sub New()
-        canPlaySounds = False
         iTotalSelectableCards = 4
         IsFrmTarotTellLoaded = False
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        canPlaySounds = True
         iTotalSelectableCards = 4
     End Sub
 

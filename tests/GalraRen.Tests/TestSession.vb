@@ -14,6 +14,8 @@ Public Class TestSession
 
     Public Sub New()
         Directory.CreateDirectory(Dir)
+        ' There is no sound card here, and Mono's player keeps a thread spinning on a missing device.
+        canPlaySounds = False
         DbPath = Path.Combine(Dir, "tarot.mdb")
         File.Copy(GetFullAppStartupPath() & GlobalMDBFileName, DbPath)
         TarotDecks.myAppPath = Dir

@@ -156,7 +156,6 @@ Public Class WindowsTests
             Dim sounds As String = "", music As String = ""
             ReadSoundSettingsFromIniFile(sounds, music)
             Assert.Equal({"False", "True"}, {sounds, music})
-            canPlaySounds = True
         End Using
     End Sub
 
