@@ -16,6 +16,8 @@ Public Class TestSession
         Directory.CreateDirectory(Dir)
         ' There is no sound card here, and Mono's player keeps a thread spinning on a missing device.
         canPlaySounds = False
+        ' Mono's file dialogs fall back to the Desktop folder and refuse every name while it is missing.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         DbPath = Path.Combine(Dir, "tarot.mdb")
         File.Copy(GetFullAppStartupPath() & GlobalMDBFileName, DbPath)
         TarotDecks.myAppPath = Dir
