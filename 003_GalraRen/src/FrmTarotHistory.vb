@@ -1,5 +1,8 @@
 Public Class FrmTarotHistory
     Public isNavWindowInFront As Boolean = False
+    ' The record "Open selected" chose (empty when none).
+    Public strCheckedUserName As String = ""
+    Public strCheckedMD5Hash As String = ""
     Public Sub ReleaseAllControls()
         ListView1.Dispose()
         ListView1 = Nothing
@@ -170,7 +173,9 @@ Public Class FrmTarotHistory
             strActiveMD5Hash = ListView1.CheckedItems(0).SubItems(2).Text
             strActiveUserName = ListView1.CheckedItems(0).SubItems(0).Text
             Close()
-            Call TarotHistoryFunctions.LoadTarotHistoryIntoTextReader(strActiveUserName, strActiveMD5Hash)
+            ' The caller of ShowDialog opens the record in the Reader once the dialog has ended.
+            strCheckedUserName = strActiveUserName
+            strCheckedMD5Hash = strActiveMD5Hash
         End If
     End Sub
 

@@ -495,6 +495,9 @@ Public Module Module2
             If IsTarotHistoryWindowOpened = False Then
                 TmpFrmTarotHistoryWindow = New FrmTarotHistory
                 TmpFrmTarotHistoryWindow.ShowDialog()
+                ' A record chosen with "Open selected" (none: -1 is returned) opens in the Reader
+                ' only now, after the dialog's modal loop has ended.
+                Call TarotHistoryFunctions.LoadTarotHistoryIntoTextReader(TmpFrmTarotHistoryWindow.strCheckedUserName, TmpFrmTarotHistoryWindow.strCheckedMD5Hash)
             Else
                 TmpFrmTarotHistoryWindow.Activate()
                 TmpFrmTarotHistoryWindow.BringToFront()

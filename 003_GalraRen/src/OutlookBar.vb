@@ -156,7 +156,16 @@ Public Class OutlookBar
         Dim btn As OutlookBarButton = ButtonAt(e.Location)
         If btn Is Nothing Then Exit Sub
         SelectedButton = btn
+        ' Mono releases the capture only after the click handlers return, and on X11 it is a pointer
+        ' grab: a program the handlers start and wait for (CustomDB) would take no mouse input.
+        Capture = False
         RaiseEvent ButtonClicked(Me, EventArgs.Empty)
+    End Sub
+
+    ' Rows scale with the form (AutoScaleMode.Font), so the close buttons beside them stay in line.
+    Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+        MyBase.ScaleControl(factor, specified)
+        If (specified And BoundsSpecified.Height) <> 0 Then ButtonHeight = CInt(m_ButtonHeight * factor.Height)
     End Sub
 
     ' Repaints the bar when buttons are added or removed; forgets removed selected/hover buttons.

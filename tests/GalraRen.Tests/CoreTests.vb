@@ -125,18 +125,7 @@ Public Class CoreTests
     <Fact>
     Public Sub NavigationOpensAndDisposesWindows()
         Using s As New TestSession()
-            Dim fillLogin As Action(Of Form) =
-                Sub(f)
-                    Dim login As FrmUserLogin = CType(f, FrmUserLogin)
-                    login.TextBoxUserName.Text = "bob"
-                    login.TextBoxPassword.Text = "pw"
-                    login.ButtonCreateAccount.PerformClick()
-                End Sub
-            Using dialogs As New DialogAnswers(fillLogin)
-                GalraRen.My.MyProject.Forms.FrmNavigate.Show()
-                Application.DoEvents()
-            End Using
-            Assert.Equal("Logged on User: <bob>", GalraRen.My.MyProject.Forms.FrmNavigate.TextBox1.Text)
+            Assert.Equal("Logged on User: <bob>", s.ShowNavigation().TextBox1.Text)
 
             NavigateToForm("FrmMorning")
             Assert.True(IsMorningWindowOpened)
@@ -145,6 +134,37 @@ Public Class CoreTests
             NavigateToForm("Dispose All")
             Assert.False(IsMorningWindowOpened)
             Assert.True(morning.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheBarReleasesTheMouseBeforeItsJobsRun()
+        Using s As New TestSession()
+            Dim bar As OutlookBar = s.ShowNavigation().OutlookBar1
+            Dim captured As Boolean? = Nothing
+            AddHandler bar.ButtonClicked, Sub() captured = bar.Capture
+            ' A real press and release from the X server, on the "Morning" row.
+            Dim p As System.Drawing.Point = bar.PointToScreen(New System.Drawing.Point(20, bar.ButtonHeight * 5 + bar.ButtonHeight \ 2))
+            Diagnostics.Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+            DialogAnswers.WaitFor(Function() captured.HasValue)
+            Assert.False(captured.Value)
+            Assert.True(IsMorningWindowOpened)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EachCloseButtonSitsBesideTheRowOfTheWindowItCloses()
+        Using s As New TestSession()
+            Dim nav As FrmNavigate = s.ShowNavigation()
+            Dim bar As OutlookBar = nav.OutlookBar1
+            Dim closes As String(,) = {{"Button1", "Spread"}, {"Button2", "Shuffle"}, {"Button3", "Prayers"}, {"Button5", "Oracle"},
+                {"Button4", "Morning"}, {"Button6", "Reader"}, {"Button7", "Email"}, {"Button8", "Update"}, {"Button9", "Laws"},
+                {"Button10", "All Cards"}, {"Button11", "P2P Net."}}
+            For i As Integer = 0 To closes.GetUpperBound(0)
+                Dim button As Control = nav.Controls(closes(i, 0))
+                Dim row As Integer = bar.Buttons.IndexOf(bar.Buttons.First(Function(b) b.Text = closes(i, 1)))
+                Assert.InRange(button.Top + button.Height \ 2 - bar.Top, row * bar.ButtonHeight, (row + 1) * bar.ButtonHeight - 1)
+            Next
         End Using
     End Sub
 End Class

@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports GalraRen
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -26,6 +27,41 @@ Public Class TestSession
         strActiveUserName = "tester"
         strActiveUserPasswd = "pw"
     End Sub
+
+    ''' <summary>
+    ''' Makes a deck folder: decktitle.txt (when a title is given), back.png (5 pixels wide) and the 82
+    ''' cards, card n being 10 + n pixels wide so that it can be told apart.
+    ''' </summary>
+    Public Shared Function MakeDeck(ByVal parent As String, ByVal folder As String, ByVal title As String) As String
+        Dim deck As String = Path.Combine(parent, folder)
+        Directory.CreateDirectory(deck)
+        If title IsNot Nothing Then File.WriteAllText(Path.Combine(deck, "decktitle.txt"), title & vbLf)
+        Using back As New Bitmap(5, 10)
+            back.Save(Path.Combine(deck, "back.png"))
+        End Using
+        For n As Integer = 0 To 81
+            Using card As New Bitmap(10 + n, 10)
+                card.Save(Path.Combine(deck, n.ToString("D2") & ".png"))
+            End Using
+        Next
+        Return deck
+    End Function
+
+    ''' <summary>Shows the navigation bar as the program starts it, creating and logging on the account bob.</summary>
+    Public Function ShowNavigation() As FrmNavigate
+        Dim fillLogin As Action(Of Form) =
+            Sub(f)
+                Dim login As FrmUserLogin = CType(f, FrmUserLogin)
+                login.TextBoxUserName.Text = "bob"
+                login.TextBoxPassword.Text = "pw"
+                login.ButtonCreateAccount.PerformClick()
+            End Sub
+        Using dialogs As New DialogAnswers(fillLogin)
+            GalraRen.My.MyProject.Forms.FrmNavigate.Show()
+            Application.DoEvents()
+        End Using
+        Return GalraRen.My.MyProject.Forms.FrmNavigate
+    End Function
 
     ''' <summary>Runs SQL on the session's database directly, for setting up rows and checking them.</summary>
     Public Function Sql(ByVal strSQL As String) As Object

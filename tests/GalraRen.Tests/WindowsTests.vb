@@ -12,29 +12,10 @@ Imports ICSharpCode.SharpZipLib.Zip
 ''' </summary>
 Public Class WindowsTests
 
-    ''' <summary>
-    ''' Makes a deck folder: decktitle.txt (when a title is given), back.png and the 82 cards, card
-    ''' n being 10 + n pixels wide so that it can be told apart.
-    ''' </summary>
-    Private Shared Function MakeDeck(ByVal parent As String, ByVal folder As String, ByVal title As String) As String
-        Dim deck As String = Path.Combine(parent, folder)
-        Directory.CreateDirectory(deck)
-        If title IsNot Nothing Then File.WriteAllText(Path.Combine(deck, "decktitle.txt"), title & vbLf)
-        Using back As New Bitmap(10, 10)
-            back.Save(Path.Combine(deck, "back.png"))
-        End Using
-        For n As Integer = 0 To 81
-            Using card As New Bitmap(10 + n, 10)
-                card.Save(Path.Combine(deck, n.ToString("D2") & ".png"))
-            End Using
-        Next
-        Return deck
-    End Function
-
     ''' <summary>A zip holding a deck's files at its root, the way decks are shared.</summary>
     Private Shared Function ZipDeck(ByVal s As TestSession, ByVal name As String, ByVal title As String) As String
         Dim zip As String = Path.Combine(s.Dir, name & ".zip")
-        Call New FastZip().CreateZip(zip, MakeDeck(Path.Combine(s.Dir, "unzipped"), name, title), False, "")
+        Call New FastZip().CreateZip(zip, TestSession.MakeDeck(Path.Combine(s.Dir, "unzipped"), name, title), False, "")
         Return zip
     End Function
 
@@ -61,8 +42,8 @@ Public Class WindowsTests
     <Fact>
     Public Sub SettingsImportsChoosesReindexesAndDeletesDecks()
         Using s As New TestSession()
-            MakeDeck(DecksDir(s), strDefaultTarotDeckFoldername, strDefaultTarotDeckTitle)
-            Dim source As String = MakeDeck(s.Dir, "Folder Deck", "Folder Deck")
+            TestSession.MakeDeck(DecksDir(s), strDefaultTarotDeckFoldername, strDefaultTarotDeckTitle)
+            Dim source As String = TestSession.MakeDeck(s.Dir, "Folder Deck", "Folder Deck")
             Dim zipped As String = ZipDeck(s, "zipped", "Zipped Deck")
             Dim untitled As String = ZipDeck(s, "untitled", Nothing)
 
@@ -99,7 +80,7 @@ Public Class WindowsTests
             ReadSelectedTarotDeckFromIniFile(title, folder)
             Assert.Equal({"Zipped Deck", "Zipped Deck"}, {title, folder})
 
-            MakeDeck(DecksDir(s), "copied by hand", "Hand Deck")
+            TestSession.MakeDeck(DecksDir(s), "copied by hand", "Hand Deck")
             settings.Button2.PerformClick()
             Assert.Contains("Hand Deck", Rows(settings.ListView1, 0))
 
@@ -179,16 +160,6 @@ Public Class WindowsTests
             Assert.Equal({"1", "3"}, Rows(history.ListView1, 1))
             Assert.Equal(2, CountUserTarotHistoryRecords("tester"))
 
-            ' Open hands the decoded reading to the Reader, which the navigation bar then shows; no
-            ' bar runs here (an earlier test may have left one marked open).
-            IsNavigationWindowOpened = False
-            CheckRows(history.ListView1, 3, "10:03")
-            history.Button1.PerformClick()
-            Assert.True(history.IsDisposed)
-            Assert.True(isTarotReaderHistoryView)
-            Assert.Equal("Reading 3", strTarotHistoryData)
-            isTarotReaderHistoryView = False
-
             TmpFrmTarotHistoryWindow = New FrmTarotHistory()
             history = TmpFrmTarotHistoryWindow
             history.Show()
@@ -197,6 +168,31 @@ Public Class WindowsTests
             Assert.Equal(0, CountUserTarotHistoryRecords("tester"))
             history.Button7.PerformClick()
             Assert.False(IsTarotHistoryWindowOpened)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HistoryOpensTheCheckedRecordInTheReaderAndTheBarLivesOn()
+        Using s As New TestSession()
+            Dim nav As FrmNavigate = s.ShowNavigation()
+            For i As Integer = 1 To 2
+                CreateNewTarotHistoryRecordInDB("bob", "Reading " & i, i, "10:0" & i, "01-01-2026")
+            Next
+            Dim openSecond As Action(Of Form) =
+                Sub(f)
+                    Dim history As FrmTarotHistory = CType(f, FrmTarotHistory)
+                    CheckRows(history.ListView1, 3, "10:02")
+                    history.Button1.PerformClick()
+                End Sub
+            Using dialogs As New DialogAnswers(openSecond)
+                NavigateToForm("FrmTarotHistory")
+            End Using
+            Application.DoEvents()
+            Assert.Equal("Reading 2", FrmTarotFileReaderWindow.RichTextBox1.Text)
+            Assert.True(nav.Visible AndAlso nav.Enabled)
+            Assert.False(TmpFrmTarotViewer.IsDisposed)
+            NavigateToForm("FrmMorning")
+            Assert.True(TmpFrmMorningWindow.Visible)
         End Using
     End Sub
 
@@ -416,7 +412,7 @@ Public Class WindowsTests
     <Fact>
     Public Sub AllCardsShowTheGridMeaningsAndZoom()
         Using s As New TestSession()
-            MakeDeck(DecksDir(s), strDefaultTarotDeckFoldername, strDefaultTarotDeckTitle)
+            TestSession.MakeDeck(DecksDir(s), strDefaultTarotDeckFoldername, strDefaultTarotDeckTitle)
             s.Sql("UPDATE tblTarotCardShortMeanings SET SHORTMEANINGS = 'Meaning of ' || CARDNAME")
             TmpFrmShowAllCardsWindow = New FrmShowAllCards()
             Dim allCards As FrmShowAllCards = TmpFrmShowAllCardsWindow
@@ -486,7 +482,7 @@ Public Class WindowsTests
     <Fact>
     Public Sub DecksNeedATitleFileAndZipsATitle()
         Using s As New TestSession()
-            Dim titled As String = MakeDeck(s.Dir, "titled", "Moon Deck" & vbLf & "second line")
+            Dim titled As String = TestSession.MakeDeck(s.Dir, "titled", "Moon Deck" & vbLf & "second line")
             Assert.Equal("Moon Deck", IsTarotDeckValid(titled))
             File.WriteAllText(Path.Combine(titled, "decktitle.txt"), "")
             Assert.Equal("", IsTarotDeckValid(titled))
@@ -509,8 +505,8 @@ Public Class WindowsTests
     Public Sub AChosenDeckThatIsGoneFallsBackToTheDefault()
         Using s As New TestSession()
             Dim title As String = "", folder As String = ""
-            MakeDeck(DecksDir(s), strDefaultTarotDeckFoldername, strDefaultTarotDeckTitle)
-            Dim moon As String = MakeDeck(DecksDir(s), "moon", "Moon Deck")
+            TestSession.MakeDeck(DecksDir(s), strDefaultTarotDeckFoldername, strDefaultTarotDeckTitle)
+            Dim moon As String = TestSession.MakeDeck(DecksDir(s), "moon", "Moon Deck")
             SetTarotDeckOnApplication("Moon Deck", "moon")
             Assert.Equal(1, UseAValidTarotDeck(title, folder))
             Assert.Equal({"Moon Deck", AddPathSep(moon)}, {title, folder})
