@@ -492,8 +492,9 @@ Partial Public Class FormTarotViewerStuff
 
         If CheckFormTarotTellingWindowOpened() = True Then Return 0
 
-        ' Any earlier pick, even a partial manual one, triggers a full rebuild.
-        If iSelectedCards >= 1 Then
+        ' Any earlier pick, even a partial manual one, triggers a full rebuild, and so does a
+        ' cleared table (PurgeEntireDeck leaves no deck).
+        If iSelectedCards >= 1 Or isCardsArrayPresent = False Then
             ' Shuffle again, flip some more.
             ResetChosenCardsVariables()
             RecreateNewRandomTarotDeck(parentForm)

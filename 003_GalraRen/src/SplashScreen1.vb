@@ -9,11 +9,7 @@ Public NotInheritable Class SplashScreen1
         TmpSplashScreen1 = Me
         IsSplashScreenLoaded = True
 
-        ' Product name from the assembly, else its title or file name.
-        Dim strTitle As String = My.Application.Info.ProductName
-        If String.IsNullOrEmpty(strTitle) Then strTitle = My.Application.Info.Title
-        If String.IsNullOrEmpty(strTitle) Then strTitle = My.Application.Info.AssemblyName
-        LabelTitle.Text = strTitle
+        LabelTitle.Text = My.Application.Info.ProductName
 
         With My.Application.Info.Version
             LabelVersion.Text = "Version " & .Major & "." & .Minor & "." & .Build

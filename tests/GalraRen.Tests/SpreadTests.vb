@@ -20,17 +20,7 @@ Public Class SpreadTests
     End Sub
 
     Private Shared Function OpenViewer(ByVal s As TestSession) As FrmTarotViewer
-        Dim deck As String = Path.Combine(s.Dir, "tarotdecks", strDefaultTarotDeckFoldername)
-        Directory.CreateDirectory(deck)
-        File.WriteAllText(Path.Combine(deck, "decktitle.txt"), "Test deck")
-        Using back As New System.Drawing.Bitmap(5, 10)
-            back.Save(Path.Combine(deck, "back.png"), System.Drawing.Imaging.ImageFormat.Png)
-        End Using
-        For n As Integer = 0 To 81
-            Using face As New System.Drawing.Bitmap(10 + n, 10)
-                face.Save(Path.Combine(deck, n.ToString("D2") & ".png"), System.Drawing.Imaging.ImageFormat.Png)
-            End Using
-        Next
+        TestSession.MakeDeck(Path.Combine(s.Dir, "tarotdecks"), strDefaultTarotDeckFoldername, "Test deck")
         s.Sql("UPDATE tblSimpleTarot SET CARDREADING = 'Reading of ' || CARDNAME, HIDDENADVICE = 'Advice of ' || CARDNAME")
 
         TmpFrmTarotViewer = New FrmTarotViewer
@@ -200,6 +190,18 @@ Public Class SpreadTests
             viewer.ClearTableToolStripMenuItem.PerformClick()
             Assert.Empty(TableCards(viewer))
             Assert.Equal("Total Cards Opened: 0", viewer.ToolStripStatusLabel1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutoSelectsOnAClearedTable()
+        Using s As New TestSession()
+            Dim viewer As FrmTarotViewer = OpenViewer(s)
+            viewer.ClearTableToolStripMenuItem.PerformClick()
+            viewer.AutoSelectToolStripMenuItem.PerformClick()
+            Assert.True(IsFrmTarotTellLoaded)
+            Assert.Equal(4, TableCards(viewer).Where(Function(c) c.isOpened).Count())
+            FrmTarotTellWindow.ButtonClose.PerformClick()
         End Using
     End Sub
 
