@@ -304,14 +304,18 @@ Public Module Module2
     End Sub
 
     ''' <summary>
-    ''' Starts a new thread to run the please-wait window and returns at once, so the caller keeps
-    ''' working while that form runs its own modal loop. The thread is not marked as background, so
-    ''' it keeps the process alive until the please-wait form closes.
+    ''' Starts a new thread to run the please-wait window and returns as soon as that window is
+    ''' flagged open, so the caller keeps working while that form runs its own modal loop, and a
+    ''' DisposeFormPleaseWaitWindow right after this call still finds the window to close. The thread
+    ''' is not marked as background, so it keeps the process alive until the please-wait form closes.
     ''' </summary>
     Public Sub DisplayFormPleaseWaitWindow()
         Dim tmpThread2 As Threading.Thread
         tmpThread2 = New Threading.Thread(AddressOf BackgroundProcess_OpenPleaseWaitWindow)
         tmpThread2.Start()
+        Do While tmpThread2.IsAlive AndAlso IsFormPleaseWaitWindowOpened = False
+            Threading.Thread.Sleep(10)
+        Loop
     End Sub
 
     ''' <summary>

@@ -190,6 +190,14 @@ Public Class SpreadTests
             viewer.ClearTableToolStripMenuItem.PerformClick()
             Assert.Empty(TableCards(viewer))
             Assert.Equal("Total Cards Opened: 0", viewer.ToolStripStatusLabel1.Text)
+            ' Even so short a job closes its please-wait window and gives the table back, each time.
+            Dim tableBack As Func(Of Boolean) = Function() Not IsFormPleaseWaitWindowOpened AndAlso viewer.Enabled
+            DialogAnswers.WaitFor(tableBack)
+            For i As Integer = 1 To 2
+                viewer.NewSequentialDeckToolStripMenuItem.PerformClick()
+                viewer.ClearTableToolStripMenuItem.PerformClick()
+                DialogAnswers.WaitFor(tableBack)
+            Next
         End Using
     End Sub
 
