@@ -39,7 +39,9 @@ Public Class FrmEmailMe
         End Try
 
         MsgBox("Your e-mail was sent. Thank you for writing!", MsgBoxStyle.Information, "E-mail sent")
-        Call CloseEmailMeWindow()
+        ' Close, not a bare Dispose, ends the Reader's modal dialog so that Mono enables the other
+        ' windows again; FormClosing then runs CloseEmailMeWindow.
+        Close()
     End Sub
 
 End Class

@@ -93,20 +93,29 @@ Public Class ShuffleOracleEmailUpdateTests
             ini.SaveINI(iniFile)
 
             Dim mail As Task(Of String) = ReceiveMail(listener)
-            Dim email As New FrmEmailMe()
-            email.Show()
-            email.TextBox1.Text = "reader@mail.example"
-            email.TextBox2.Text = "A question"
-            email.TextBox3.Text = "Is the Tower a bad card?"
-            Using dialogs As New DialogAnswers()
-                email.Button1.PerformClick()
-                Assert.Equal("E-mail sent: Your e-mail was sent. Thank you for writing!", dialogs.Seen.Single())
+            ' Written in the dialog the Reader's "Email me" opens; sending closes it and gives the Reader back.
+            FrmTarotFileReaderWindow = New FrmTarotFileReader()
+            Dim reader As FrmTarotFileReader = FrmTarotFileReaderWindow
+            reader.Show()
+            IsFormTarotFileReaderOpened = False ' closed with the session's forms: the bar that closes it is not started here
+            Dim email As FrmEmailMe = Nothing
+            Dim write As Action(Of Form) = Sub(f)
+                                               email = CType(f, FrmEmailMe)
+                                               email.TextBox1.Text = "reader@mail.example"
+                                               email.TextBox2.Text = "A question"
+                                               email.TextBox3.Text = "Is the Tower a bad card?"
+                                               email.Button1.PerformClick()
+                                           End Sub
+            Using dialogs As New DialogAnswers(write)
+                reader.ToolStripButton9.PerformClick()
+                Assert.Equal("E-mail sent: Your e-mail was sent. Thank you for writing!", dialogs.Seen(1))
             End Using
             Assert.True(mail.Wait(10000))
             Assert.Contains("RCPT TO:<support@mail.example>", mail.Result)
             Assert.Contains("Subject: A question", mail.Result)
             Assert.Contains("Is the Tower a bad card?", mail.Result)
             Assert.True(email.IsDisposed)
+            Assert.True(reader.Enabled)
 
             ' With no server listening the mail is not sent, and the window stays open.
             listener.Stop()
