@@ -412,12 +412,17 @@ Public Class FrmSettings
                 ' list meanwhile.
                 Me.Enabled = False
 
+                Dim iFailed As Integer = 0
                 For Each strvar In OpenFileDialog1.FileNames
-                    Call ImportNewTarotDeckZipFile(strvar)
+                    If ImportNewTarotDeckZipFile(strvar) <> 1 Then iFailed += 1
                     Me.ProgressBar1.Increment(1)
                 Next strvar
 
-                MessageBox.Show("Selected source Tarot Deck Zip file(s) was/were imported into the Quarodor's application default: tarotdecks folder, you can use it/them now", "Successfully imported the source tarot deck zip file(s)!", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If iFailed = 0 Then
+                    MessageBox.Show("Selected source Tarot Deck Zip file(s) was/were imported into the Quarodor's application default: tarotdecks folder, you can use it/them now", "Successfully imported the source tarot deck zip file(s)!", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    MessageBox.Show("There was an error while processing the zip file(s)! It might be that the zip file(s) was/were not imported successfully!", "Error encountered!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
                 Call FillListView1WithTarotDecks()
                 ProgressBar1.Value = 0
                 ProgressBar1.Visible = False

@@ -425,7 +425,7 @@ Module TarotDecks
 
     ''' <summary>
     ''' Returns 1 when imported, 0 for an empty path, -1 when the base folder cannot be made, the
-    ''' zip is missing or extraction throws, and -2 when the archive holds no deck.
+    ''' zip is missing or extraction or the move throws, and -2 when the archive holds no deck.
     ''' </summary>
     Public Function ImportNewTarotDeckZipFile(ByVal strZipPathFile As String) As Integer
         Dim folderpath As String = GetTarotDeckBaseFolder()
@@ -487,12 +487,22 @@ Module TarotDecks
         ' temp\mydeck.zip, then temp\Moon Deck.
         strfileFullPath = tempfolderpath & returnstring
         mydeckfolder = New DirectoryInfo(tFile)
+        ' A title that names a path (separators, "..", a root) would leave the temp folder: no deck.
+        If returnstring <> Path.GetFileName(returnstring.Replace("\", "/")) OrElse returnstring.Trim("."c) = "" Then
+            DeleteDirectory(tFile)
+            Return -2
+        End If
 
         ' A leftover folder with the same name would make MoveTo fail, so it is removed first.
         If Directory.Exists(strfileFullPath) = True Then
             DeleteDirectory(strfileFullPath)
         End If
-        mydeckfolder.MoveTo(strfileFullPath)
+        Try
+            mydeckfolder.MoveTo(strfileFullPath)
+        Catch exp As Exception
+            DeleteDirectory(tFile)
+            Return -1
+        End Try
 
         CopyDirectory(strfileFullPath, folderpath)
         DeleteDirectory(strfileFullPath)

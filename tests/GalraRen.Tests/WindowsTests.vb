@@ -69,6 +69,10 @@ Public Class WindowsTests
                 settings.Button5.PerformClick()
                 Assert.Contains("does not contain a valid Tarot Deck", dialogs.Seen.Last())
             End Using
+            Using dialogs As New DialogAnswers("""zipped.zip"" ""untitled.zip""", "OK")
+                settings.Button5.PerformClick()
+                Assert.Contains("error while processing", dialogs.Seen.Last())
+            End Using
             Assert.Equal({"Folder Deck", strDefaultTarotDeckFoldername, "Zipped Deck"}, Rows(settings.ListView1, 1).OrderBy(Function(x) x))
 
             CheckRows(settings.ListView1, 0, "Zipped Deck")
@@ -491,6 +495,9 @@ Public Class WindowsTests
             Assert.Equal(0, ImportNewTarotDeckFolder(titled))
 
             Assert.Equal(-2, ImportNewTarotDeckZipFile(ZipDeck(s, "untitled", Nothing)))
+            Assert.Equal(-2, ImportNewTarotDeckZipFile(ZipDeck(s, "slashed", "Sun/Moon Deck")))
+            Assert.Equal(-1, ImportNewTarotDeckZipFile(ZipDeck(s, "long", New String("x"c, 300))))
+            Assert.False(Directory.Exists(Path.Combine(Path.GetTempPath(), "long.zip")))
             Assert.Empty(Directory.GetDirectories(DecksDir(s)))
             Assert.Equal(1, ImportNewTarotDeckZipFile(ZipDeck(s, "moon", "Moon Deck")))
             Assert.Equal({"Moon Deck"}, Directory.GetDirectories(DecksDir(s)).Select(Function(d) Path.GetFileName(d)))
