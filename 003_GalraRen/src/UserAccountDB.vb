@@ -24,7 +24,7 @@ Module UserAccountDB
 		Try
 			objConnection.Open("", "", "", -1)
 
-		Catch oState As System.IO.IOException
+		Catch oState As Exception
 			MsgBox( _
 				  "A critical error occured while opening the database file: Simple_Tarot.accdb. " & _
 				  "The file must be present in the same folder where this application exists.", _
@@ -58,6 +58,8 @@ Module UserAccountDB
 
 
 		Catch oState As Exception
+			objConnection.Close()
+			Return -1
 		End Try
 
 		If iCount > 0 Then
@@ -74,7 +76,12 @@ Module UserAccountDB
 			objCommand.CommandText = strSQLInsertLoginInfo
 			objCommand.Parameters.Append(CreateTextParameter(objCommand, "UserName", strUserName))
 			objCommand.Parameters.Append(CreateTextParameter(objCommand, "UserPasswd", strPassword))
-			objCommand.Execute()
+			Try
+				objCommand.Execute()
+			Catch oState As Exception
+				objConnection.Close()
+				Return -1
+			End Try
 			objRecordsetLookup.Close()
 
 			' disconnect from the data source.
@@ -104,7 +111,7 @@ Module UserAccountDB
 		Try
 			objConnection.Open("", "", "", -1)
 
-		Catch oState As System.IO.IOException
+		Catch oState As Exception
 			MsgBox( _
 				  "A critical error occured while opening the database file: Simple_Tarot.accdb. " & _
 				  "The file must be present in the same folder where this application exists.", _
@@ -134,7 +141,8 @@ Module UserAccountDB
 
 
 		Catch oState As Exception
-
+			objConnection.Close()
+			Return -1
 		End Try
 
 		If iCount <= 0 Then

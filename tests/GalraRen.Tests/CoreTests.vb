@@ -80,6 +80,16 @@ Public Class CoreTests
             login.Show()
             login.ButtonCancel.PerformClick()
             Assert.True(isUserLoginCancelled)
+
+            ' A database without the accounts table, or no database at all, answers -1.
+            s.Sql("DROP TABLE tblUsers")
+            Assert.Equal(-1, CreateUserAccountInDB("carol", "pw"))
+            Assert.Equal(-1, isUserAccountExistsInDB("alice", "secret"))
+            File.WriteAllText(s.DbPath, "not a database")
+            Using dialogs As New DialogAnswers()
+                Assert.Equal(-1, CreateUserAccountInDB("carol", "pw"))
+                Assert.Contains("Database not found or is corrupt", dialogs.Seen.Single())
+            End Using
         End Using
     End Sub
 
