@@ -90,7 +90,7 @@ Public Class FrmTarotHistory
         i = 0
         ' Length 5 gives a loop over indices 0 to 4.
         intHistoryLenBound = arrTarotHistoryRecNumb.Length
-        If intHistoryLenBound > 1 Then
+        If intHistoryLenBound >= 0 Then
             intHistoryLenBound -= 1
         End If
 

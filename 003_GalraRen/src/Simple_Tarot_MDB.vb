@@ -126,7 +126,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return "A critical error occured while opening this application's database file!"
         End Try
@@ -201,7 +201,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -254,7 +254,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return "A critical error occured while opening this application's database file!"
         End Try
@@ -325,7 +325,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As System.IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -407,7 +407,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
 
             Return "A critical error occured while opening this application's database file!"
@@ -466,7 +466,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: QUARODOR_DATABASE.mdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
 
             Return "A critical error occured while opening this application's database file!"
@@ -527,7 +527,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
 
             Return "A critical error occured while opening this application's database file!"
@@ -659,7 +659,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             Return -1
         End Try
 
@@ -678,7 +678,8 @@ Module Simple_Tarot_MDB
 
 
         Catch ex As Exception
-            ' NOt really needed to be handled.
+            cn.Close()
+            Return -1
         End Try
 
 
@@ -760,7 +761,7 @@ Module Simple_Tarot_MDB
 
         Try
             cn.Open()
-        Catch ex As IO.IOException
+        Catch ex As Exception
             MsgBox("A critical error occured while opening the database file: QUARODOR_DATABASE.mdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
 
             Return "A critical error occured while opening this application's database file!"

@@ -119,10 +119,9 @@ Module TarotHistoryFunctions
 
         oConn.ConnectionString = connectionstring
 
-        ' Only IOException is caught here. Any other error from Open goes up to the caller.
         Try 'to open the connection
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return Nothing
         End Try
@@ -159,7 +158,12 @@ Module TarotHistoryFunctions
 
         End Try
 
-
+        ' None of the user's rows has this hash (a deleted record, say): no data.
+        If rs.EOF Then
+            rs.Close()
+            oConn.Close()
+            Return ""
+        End If
         rs.MoveFirst()
         rs.Move(0)
 
@@ -202,7 +206,7 @@ Module TarotHistoryFunctions
 
         Try 'to open the connection
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return Nothing
         End Try
@@ -290,7 +294,7 @@ Module TarotHistoryFunctions
 
         Try 'open connection with the string
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -377,7 +381,7 @@ Module TarotHistoryFunctions
         oConn.ConnectionString = connectionstring 'the global DB string
         Try 'open connection with the string
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -420,7 +424,8 @@ Module TarotHistoryFunctions
                 rs = oConn.Execute(sqlstring)
                 smallest_idnum = rs.Fields.Item("smallest_idnum").Value
             Catch ex As Exception
-
+                oConn.Close()
+                Return -1
             End Try
 
             'WE NEED TO DELETE THE RECORD WITH THE SMALLEST UNIQUE ID NUMBER
@@ -430,7 +435,8 @@ Module TarotHistoryFunctions
                 oComm.CommandText = sqlstring
                 oComm.Execute()
             Catch ex As Exception
-
+                oConn.Close()
+                Return -1
             End Try
 
         End While
@@ -472,7 +478,7 @@ Module TarotHistoryFunctions
 
         Try 'to open the connection
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -560,7 +566,7 @@ Module TarotHistoryFunctions
         oConn.ConnectionString = connectionstring 'the global DB string
         Try 'open connection with the string
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -619,7 +625,7 @@ Module TarotHistoryFunctions
 
         Try 'open connection with the string
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -663,7 +669,7 @@ Module TarotHistoryFunctions
 
         Try 'open connection with the string
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -707,7 +713,7 @@ Module TarotHistoryFunctions
 
         Try 'open connection with the string
             oConn.Open()
-        Catch ex As IOException 'that means DB not found
+        Catch ex As Exception 'that means DB not found
             MsgBox("A critical error occured while opening the database file: Simple_Tarot.accdb. The file must be present in the same folder where this application exists.", MsgBoxStyle.Critical, "Database not found or is corrupt")
             Return -1
         End Try
@@ -727,6 +733,7 @@ Module TarotHistoryFunctions
 
         '-------------------------------------------
         If intLargestIdnum <= 0 Then
+            oConn.Close()
             Return 0
         End If
 
@@ -743,7 +750,7 @@ Module TarotHistoryFunctions
     'usage procedure:.........
     'Returns:.................INTEGER. (-1)Record data not saved due to some reason
     '                                    such as the database not being found
-    '                         (1) Record data saved in the db
+    '                         (1) Record data saved in the db, (0) the same record exists
     '------------------------------------------------------------------------------------
     Public Function AddNewTarotHistoryInUserAccount(ByVal strUserName As String) As Integer
 
@@ -772,11 +779,10 @@ Module TarotHistoryFunctions
         Dim myTarotHistoryTime As String = TimeString()
 
         iTarotHistoryNumber = 0
-        ' The result of CreateNewTarotHistoryRecordInDB is stored but not checked. This function
-        ' returns 1 even when that call returned 0 for a duplicate or -1.
+        ' The result of CreateNewTarotHistoryRecordInDB is returned: 0 for a duplicate, -1 on error.
         iTarotHistoryNumber = CreateNewTarotHistoryRecordInDB(strUserName, strTarotData, iNewUserRecordNumber, myTarotHistoryTime, myTarotHistoryDate)
 
-        Return 1
+        Return iTarotHistoryNumber
 
     End Function
 End Module

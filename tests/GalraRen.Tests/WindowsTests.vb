@@ -554,6 +554,13 @@ Public Class WindowsTests
             Assert.Equal(0L, s.Sql("SELECT COUNT(*) FROM tblTarotHistory WHERE HistoryDataMD5Hash = 'h1'"))
             Assert.Equal("Reading 101", FetchUserHistoryRecordFromDB("tester", FetchUserHistoryFieldRowsFromDB("tester", "HistoryDataMD5Hash")(99)))
             Assert.Equal(1, CountUserTarotHistoryRecords("other"))
+            Assert.Equal("", FetchUserHistoryRecordFromDB("tester", "no such hash"))
+
+            ' A delete that fails (a locked table) ends the pruning with -1 instead of looping.
+            s.Sql("CREATE TRIGGER locked BEFORE DELETE ON tblTarotHistory BEGIN SELECT RAISE(ABORT, 'locked'); END")
+            Dim pruning As Task(Of Integer) = Task.Run(Function() DeleteOlderRecordsFromDB("tester"))
+            Assert.True(pruning.Wait(10000))
+            Assert.Equal(-1, pruning.Result)
         End Using
     End Sub
 
