@@ -126,9 +126,7 @@ Global.System.ComponentModel.DefaultProperty("Text")> Public Class Symbol
         Set(ByVal value As Boolean)
             If Not (Me._upRight = value) Then
                 Me._upRight = value
-                ' The change notification uses the name "UpRight", not the property's spelling
-                ' "Upright".
-                OnPropertyChanged(New System.ComponentModel.PropertyChangedEventArgs("UpRight"))
+                OnPropertyChanged(New System.ComponentModel.PropertyChangedEventArgs("Upright"))
             End If
         End Set
     End Property
@@ -204,7 +202,7 @@ Global.System.ComponentModel.DefaultProperty("Text")> Public Class Symbol
     ''' numeric style, system rendering.
     ''' </summary>
     Public Sub New(ByVal name As String, ByVal clockRadius As Single, ByVal relativeRadius As Single, ByVal angle As Single, ByVal index As Integer, ByVal offset As Point)
-        MyClass.New(name, angle, numerics(index), New Font("Engravers MT", 9.75!, FontStyle.Bold), _
+        MyClass.New(name, angle, numerics(index), Nothing, _
             Color.Black, offset, index, True, True, SymbolStyle.Numeric, clockRadius, relativeRadius, TextRenderingHint.SystemDefault)
     End Sub
 

@@ -40,7 +40,7 @@ Partial Public Class Center
                 Throw New InvalidEnumArgumentException("smoothMode", value, GetType(SmoothMode))
             If _smoothMode <> value Then
                 _smoothMode = value
-                OnPropertyChanged(New PropertyChangedEventArgs("SmoothingMode"))
+                OnPropertyChanged(New PropertyChangedEventArgs("SmoothMode"))
             End If
         End Set
     End Property

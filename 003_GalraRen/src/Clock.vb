@@ -903,6 +903,7 @@ Public Partial Class Clock
                 clockSymbol.ClockRadius = _radius
             Next clockSymbol
         End If
+        MyBase.OnResize(e)
     End Sub
 
     Protected Overridable Sub OnTimeChanged(ByVal e As EventArgs)

@@ -18,9 +18,9 @@ Public Class SymbolConverter
             Throw New ArgumentNullException("destinationType")
         End If
 
-        ' value must not be Nothing. The exact type match means subclasses of Symbol fall through
-        ' to the base converter.
-        If (value.GetType Is GetType(Symbol)) Then
+        ' Nothing and subclasses of Symbol (by the exact type match) fall through to the base
+        ' converter.
+        If (value IsNot Nothing AndAlso value.GetType Is GetType(Symbol)) Then
             Dim symbol As Symbol = DirectCast(value, Symbol)
 
             If (destinationType Is GetType(System.ComponentModel.Design.Serialization.InstanceDescriptor)) Then

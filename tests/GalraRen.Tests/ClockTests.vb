@@ -9,8 +9,12 @@ Public Class ClockTests
     <Fact>
     Public Sub PaintsTheTimeSetThroughUtcOffset()
         Using f As New Form(), clock As New Clock()
+            Dim resized As Boolean = False
+            AddHandler clock.Resize, Sub(sender, e) resized = True
             ' Resized after construction, so the hands and markers are rebuilt for radius 100.
             clock.Size = New Size(200, 200)
+            Assert.True(resized)
+            Assert.Equal("", New SymbolConverter().ConvertTo(Nothing, GetType(String)))
             f.Controls.Add(clock)
             f.Show()
             clock.UtcOffset = TimeSpan.FromHours(3) - DateTime.UtcNow.TimeOfDay
