@@ -4,7 +4,7 @@ Module modSound
 
 #Region " Sound Support "
 
-    Public Declare Function mciSendString Lib "Winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, ByVal lpstrReturnString As String, ByVal uReturnLength As Long, ByVal hwndCallback As Long) As Long
+    Public Declare Function mciSendString Lib "Winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, ByVal lpstrReturnString As String, ByVal uReturnLength As Integer, ByVal hwndCallback As IntPtr) As Integer
 
     ' From   help of waveOutReset API
     Public Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
@@ -12,14 +12,13 @@ Module modSound
     Public strActiveMidiFile As String = ""
 
     ''' <summary>
-    ''' The result is the whole 257-character buffer, not cut at the end of the returned path, and
-    ''' the API's return value is not checked.
+    ''' The result is the buffer cut to the length of the path the API returns.
     ''' </summary>
     Public Function GetShortPath(ByVal strLongPath As String) As String
         Dim strBuffer As String
         strBuffer = Space$(257)
-        GetShortPathName(strLongPath, strBuffer, 256)
-        GetShortPath = strBuffer
+        Dim iLength As Integer = GetShortPathName(strLongPath, strBuffer, 256)
+        GetShortPath = Left$(strBuffer, iLength)
     End Function
 
 
