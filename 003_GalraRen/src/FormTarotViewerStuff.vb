@@ -1095,6 +1095,7 @@ Partial Public Class FormTarotViewerStuff
         ' ShowDialog blocks until the window closes, so the main window is brought forward only
         ' after that.
         MyForm.ShowDialog()
+        MyForm.Dispose()
 
         ' Out of modalDialog, Should bring Main Window In Front.
         BringNavWindowInFront()

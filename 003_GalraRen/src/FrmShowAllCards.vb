@@ -216,7 +216,7 @@ Public Class FrmShowAllCards
             CardsArray.Clear()
             CardsArray = Nothing
 
-            For Each thiscontrol As Control In Panel1.Controls
+            For Each thiscontrol As Control In New ArrayList(Panel1.Controls)
                 thiscontrol.Dispose()
                 Panel1.Controls.Remove(thiscontrol)
                 thiscontrol = Nothing
@@ -447,20 +447,18 @@ Public Class FrmShowAllCards
 
             Case Else
         End Select
-        ' Every key is marked handled, not only the paging keys. With KeyPreview on, this applies
-        ' to whichever control has focus.
-        e.Handled = True
+        ' Only the paging keys are marked handled, so the focused control keeps all other keys.
+        e.Handled = (keypress = Keys.PageUp OrElse keypress = Keys.PageDown)
     End Sub
 
-    Private Sub FrmShowAllCards_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    ' Not wired to KeyUp: KeyDown already scrolls once for each key press.
+    Private Sub FrmShowAllCards_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Dim keypress As Keys = e.KeyCode
         Dim ivertscrollbarnewposition As Integer = 0
         Select Case keypress
             Case Keys.PageUp
                 Panel1.Select()
                 Panel1.Focus()
-                ' Uses the same 150-pixel step as KeyDown, and both handlers run for each key
-                ' press.
                 ivertscrollbarnewposition = Panel1.VerticalScroll.Value - 150
                 If (ivertscrollbarnewposition > 0) Then
                     Panel1.VerticalScroll.Value = ivertscrollbarnewposition
