@@ -348,6 +348,13 @@ Public Class FrmMain
             Exit Sub
         End If
 
+        If StrSingleLine = "Enter the message or plea sentence here." Then
+
+            MsgBox("Please enter a prayer or plea sentence in the appropirate text box.")
+            Exit Sub
+
+        End If
+
         If RadioButton1.Checked = True Then
 
             If intCount <= 0 Then
@@ -413,14 +420,6 @@ Public Class FrmMain
 
         Else
 
-            Exit Sub
-
-        End If
-
-        ' Only the count mode reaches this check; the timed and endless branches exit earlier.
-        If StrSingleLine = "Enter the message or plea sentence here." Then
-
-            MsgBox("Please enter a prayer or plea sentence in the appropirate text box.")
             Exit Sub
 
         End If
