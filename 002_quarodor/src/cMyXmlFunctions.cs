@@ -134,7 +134,7 @@ namespace quarodor
 
         public static string Xml_AddPropertyToXmlString(string strXmlInput, params string[] args)
         {
-            StringBuilder strbReturn = new StringBuilder("");
+            StringBuilder strbReturn = new StringBuilder(strXmlInput);
 
             // A null strXmlInput throws here, before the length check below is reached, because
             // the StringBuilder is built from it first.
@@ -148,16 +148,14 @@ namespace quarodor
             if (intTotalArgs <= 0)
                 return "";
 
-            // Each pass consumes two arguments, a name then a value, so an odd count makes the
-            // last read run past the end and throw. Every pass starts again from the unchanged
-            // strXmlInput, so only the last name/value pair is in the result; with "A","1","B","2"
-            // the output holds only <B>2</B>.
-            for (i = 0; i < intTotalArgs; i++)
+            // Each pass consumes two arguments, a name then a value, and adds them to the result
+            // of the pass before; a last name without a value is left out.
+            for (i = 0; i + 1 < intTotalArgs; i++)
             {
                 string varPropertyElementName = args[i];
                 i++;
                 string varPropertyElementValue = args[i];
-                strbReturn = Xml_InsertPrimaryElementToXmlString(new StringBuilder(strXmlInput), varPropertyElementName, varPropertyElementValue);
+                strbReturn = Xml_InsertPrimaryElementToXmlString(strbReturn, varPropertyElementName, varPropertyElementValue);
             }
 
             return strbReturn.ToString();
@@ -349,10 +347,10 @@ namespace quarodor
 
             // Counting starts at intInitialIndex and stops at the first missing number, so with
             // Note__01, Note__02 and Note__04 and a start of 1 only the first two are read. The
-            // bound is the count of all descendant elements, child elements included, so it only
-            // caps the loop and never ends it before a gap does.
+            // bound is the start plus the count of all descendant elements, child elements
+            // included, so it only caps the loop and never ends it before a gap does.
             int i = intInitialIndex;		// start from the number where the first contact element clone is (i.e. usually of initial index 1)
-            while (i < allElements.Count)
+            while (i < intInitialIndex + allElements.Count)
             {
                 // first fetch the set of elements within the target PrimaryElement (this contains the secondary elements
                 xmlNodeWorkElement = xmlnodeRoot.SelectSingleNode(strElementName + "__" + i.ToString("D2"));
@@ -585,14 +583,14 @@ namespace quarodor
                 else
                 {
                     // With a start of 0, finding __00 to __04 leaves i at 5 and returns 5. With a
-                    // start of 1, finding __01 to __04 also leaves i at 5 but returns 4, which is
-                    // the true number of elements found.
+                    // start of 3, finding __03 to __05 leaves i at 6 and returns 3, the number of
+                    // elements found.
                     if (i > intInitialIndex)                // that means there is at least one element 
                     {
                         if (intInitialIndex == 0)
                             return i;                // start with 0 as initial index, so that means elements of count 0 if element of count n is found                                                                                  
                         else
-                            return i - 1;           // start with any other number as initial index, so that means elements of count 1 if element of count n + 1 is found
+                            return i - intInitialIndex;   // start with any other number as initial index: the elements found from it
                     }
                     else
                     {

@@ -61,6 +61,14 @@ public class QuarodorTests
     }
 
     [Fact]
+    public void PropertiesAreAddedAndClonesCounted()
+    {
+        string xml = cMyXmlFunctions.Xml_AddPropertyToXmlString(cMyXmlFunctions.Xml_BuildFreshNewXmlString(), "A", "1", "B", "2", "C");
+        Assert.Equal(new[] { "1", "2" }, new[] { cMyXmlFunctions.FindPrimaryElementValueInXmlString(xml, "A"), cMyXmlFunctions.FindPrimaryElementValueInXmlString(xml, "B") });
+        Assert.Equal(3, cMyXmlFunctions.Xml_CountPrimaryElementClonesExistInXmlString("<QUARODOR><N__03/><N__04/><N__05/></QUARODOR>", "N", 3));
+    }
+
+    [Fact]
     public void InvalidXmlAndMissingFile()
     {
         string dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
