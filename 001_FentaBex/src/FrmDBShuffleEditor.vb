@@ -136,9 +136,9 @@ Public Class FrmDBShuffleEditor
                 Me.Enabled = True
                 Dim iK As Integer = 0
                 Dim iJ As Integer = 0
-                ' Only the title list and the sixth-reading list are checked for entries. The loop
-                ' below expects all seven lists to hold at least intTotalShuffleCards items.
-                If (strCardTitleDBArray.Count <= 0 Or strShortReadingDB6Array.Count <= 0) Then
+                ' The loop below reads intTotalShuffleCards items from each of the seven lists, so a
+                ' file short of a card or a field is refused before anything is erased.
+                If (strCardTitleDBArray.Count < intTotalShuffleCards Or strShortReadingDB1Array.Count < intTotalShuffleCards Or strShortReadingDB2Array.Count < intTotalShuffleCards Or strShortReadingDB3Array.Count < intTotalShuffleCards Or strShortReadingDB4Array.Count < intTotalShuffleCards Or strShortReadingDB5Array.Count < intTotalShuffleCards Or strShortReadingDB6Array.Count < intTotalShuffleCards) Then
                     MsgBox("Error: Nothing was imported. It maybe that this input file was not a proper Quarodor Tarot Shuffle Cards Xml file. Aborted.", MsgBoxStyle.Critical, "Error: Empty or invalid file given for import.")
                 Else
                     ' The table is erased only after the file has yielded entries, so an empty or

@@ -140,6 +140,15 @@ Public Class FentaBexTests
         ' Fields that were empty come back with the import's placeholder text.
         Assert.StartsWith("UNEDITED FIELD", Card(81)(1))
         Assert.Equal("The Fool", f.TxtDBCardTitle.Text)
+
+        ' A file short of a card is refused before the table is erased.
+        File.WriteAllText(xmlPath, Text.RegularExpressions.Regex.Replace(File.ReadAllText(xmlPath), "<CARD__81>.*</CARD__81>", "", Text.RegularExpressions.RegexOptions.Singleline))
+        Using dialogs As New DialogAnswers("Yes", xmlPath)
+            f.ToolStripButton2.PerformClick()
+            Assert.Contains("Nothing was imported", dialogs.Seen.Last())
+        End Using
+        Assert.Equal("Nouveau départ", Card(0)(1))
+        Assert.True(f.Enabled)
     End Sub
 
     <Fact>
