@@ -38,6 +38,9 @@ Public Class TextPrint2
 
     Protected Overrides Sub OnBeginPrint(ByVal ev As PrintEventArgs)
         MyBase.OnBeginPrint(ev)
+        ' Each job, such as a preview and then the print, starts at the beginning of the text.
+        varStart = 0
+        varChar = 0
 
         ' A font set through the Font property before printing is kept. Otherwise 12 pt Times New
         ' Roman is used.
@@ -158,10 +161,15 @@ Public Class TextPrint2
             varTop += varFnt.Height
             If e.MarginBounds.Bottom - varTop < varFnt.Height Then
                 ' varStart and varChar are fields, so the next OnPrintPage call resumes from this
-                ' line and character.
-                varChar = j
+                ' line at the character after the last one handled (j is one before it after Exit
+                ' For, and past the end when the line is finished), or from the next line.
+                varChar = j + 1
                 varStart = i
-                e.HasMorePages = True
+                If varChar >= varCharsToWrite.GetUpperBound(1) Then
+                    varChar = 0
+                    varStart = i + 1
+                End If
+                e.HasMorePages = varStart <= MySplitLine.GetUpperBound(0)
                 Exit Sub
             Else
                 varChar = 0
@@ -244,6 +252,8 @@ Public Class TextPrint3
 
     Protected Overrides Sub OnBeginPrint(ByVal ev As PrintEventArgs)
         MyBase.OnBeginPrint(ev)
+        varStart = 0
+        varChar = 0
 
         If fntPrintFont Is Nothing Then
             fntPrintFont = New System.Drawing.Font("Times New Roman", 12, FontStyle.Regular, GraphicsUnit.Point)
@@ -341,11 +351,15 @@ Public Class TextPrint3
 
             varTop += varFnt.Height
             If e.MarginBounds.Bottom - varTop < varFnt.Height Then
-                ' The line and character are saved so that printing resumes there on the next
-                ' page.
-                varChar = i
+                ' The line and the character after the last one handled are saved so that printing
+                ' resumes there on the next page, or on the next line once this one is finished.
+                varChar = i + 1
                 varStart = j
-                e.HasMorePages = True
+                If varChar >= varCharsToWrite.GetUpperBound(1) Then
+                    varChar = 0
+                    varStart = j + 1
+                End If
+                e.HasMorePages = varStart <= MySplitLine.GetUpperBound(0)
                 Exit Sub
             Else
                 varChar = 0

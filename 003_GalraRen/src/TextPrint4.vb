@@ -26,6 +26,8 @@ Public Class TextPrint4
 	End Property
 	Protected Overrides Sub OnBeginPrint(ByVal ev As System.Drawing.Printing.PrintEventArgs)
 		MyBase.OnBeginPrint(ev)
+		varStart = 0
+		varChar = 0
 		If fntPrintFont Is Nothing Then
 			fntPrintFont = New Font("Times New Roman", 12, FontStyle.Regular, GraphicsUnit.Point)
 		End If
@@ -129,9 +131,13 @@ Public Class TextPrint4
 			nTop = nTop + fntToPrint.Height
 
 			If e.MarginBounds.Bottom - nTop < fntToPrint.Height Then
-				varChar = i
+				varChar = i + 1
 				varStart = k
-				e.HasMorePages = True
+				If varChar >= varString.GetUpperBound(1) Then
+					varChar = 0
+					varStart = k + 1
+				End If
+				e.HasMorePages = varStart <= MySplitLine.GetUpperBound(0)
 				Return
 			Else
 				varChar = 0

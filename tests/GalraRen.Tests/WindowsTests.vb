@@ -409,6 +409,18 @@ Public Class WindowsTests
         End Using
     End Sub
 
+    ''' <summary>The laws print through TextPrint3; TextPrint2 and TextPrint4 lay out pages the same way.</summary>
+    <Fact>
+    Public Sub LawsPrintTheirTextOverAsManyPagesAsItNeedsEachTime()
+        Dim text As String = String.Join(vbCrLf, Enumerable.Range(1, 10).Select(Function(i) "law " & i))
+        Dim row As Integer = New Font("Times New Roman", 12).Height
+        For Each doc As PrintDocument In {New TextPrint3(text), New TextPrint2(text, ""), New TextPrint4(text, "")}
+            ' Four rows a page: 4 + 4 + 2 lines, and the same again when a preview is followed by the print.
+            Assert.Equal(3, PrintPages(doc, New Rectangle(20, 20, 300, CInt(4.75 * row))))
+            Assert.Equal(3, PrintPages(doc, New Rectangle(20, 20, 300, CInt(4.75 * row))))
+        Next
+    End Sub
+
     <Fact>
     Public Sub AllCardsShowTheGridMeaningsAndZoom()
         Using s As New TestSession()
