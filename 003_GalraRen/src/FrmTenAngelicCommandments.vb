@@ -89,6 +89,7 @@ Public Class FrmTenAngelicCommandments
                     Dim acc As String = TextBox1.Text
                     astr &= acc
                     Dim textpr As New GalraRen.TextPrint3("")
+                    textpr.PrinterSettings = PrintDialog1.PrinterSettings
                     textpr.Text = astr
                     textpr.Font = New Font("Verdana", 11)
                     textpr.Print()

@@ -21,7 +21,8 @@ Public Class TextPrint2
     Sub New(ByVal Text As String, ByVal pName As String)
         varStart = 0
         strText = Text
-        ' The printer is chosen by name here. TextPrint3 keeps the default printer.
+        ' The printer is chosen by name here. TextPrint3 starts on the default printer; its caller
+        ' hands it the printer settings chosen in the print dialog.
         PrinterSettings.PrinterName = pName
         MySplitLine = strText.Split(Chr(13))
     End Sub
@@ -222,8 +223,8 @@ Public Class TextPrint2
 End Class
 
 ''' <summary>
-''' Same layout as TextPrint2, but it prints to the default printer and tightens spacing by a fixed
-''' 4 units.
+''' Same layout as TextPrint2, but it takes no printer name (it starts on the default printer) and
+''' tightens spacing by a fixed 4 units.
 ''' </summary>
 Public Class TextPrint3
     Inherits Drawing.Printing.PrintDocument
