@@ -159,12 +159,13 @@ Public Class TarotCardsPrint
             ev.Graphics.MeasureString(Mid(arrayCardTexts(intCurrentCard), UpgradeZeros(g)), Font, New SizeF(iWidth, iCardAvailableSize), fmt, intCharsFitted, intLinesFilled)
 
             ev.Graphics.DrawString(Mid(arrayCardTexts(intCurrentCard), UpgradeZeros(g)), Font, Brushes.Black, rectCardPressPrint, fmt)
+            fmt.Dispose()
 
             ' g becomes the 1-based Mid start of the next unprinted character; e.g. 300 characters
             ' fitted on the first page gives g = 301, and 200 more on the next page g = 501.
             g = UpgradeZeros(g) + intCharsFitted
 
-            If g < arrayCardTexts(intCurrentCard).Length Then
+            If g <= arrayCardTexts(intCurrentCard).Length Then
                 ev.HasMorePages = True
                 boolIsPrintingPages = True
             Else
@@ -196,10 +197,12 @@ Public Class TarotCardsPrint
             ev.Graphics.MeasureString(Mid(strInitialText, UpgradeZeros(g)), Font, New SizeF(iWidth, iHeight), fmt, intCharsFitted, intLinesFilled)
 
             ev.Graphics.DrawString(Mid(strInitialText, UpgradeZeros(g)), Font, Brushes.Black, rectCardPressPrint, fmt)
+            fmt.Dispose()
 
-            g += intCharsFitted
+            ' As for the cards, g becomes the 1-based Mid start of the next unprinted character.
+            g = UpgradeZeros(g) + intCharsFitted
 
-            If g < strInitialText.Length Then
+            If g <= strInitialText.Length Then
                 ev.HasMorePages = True
             Else
 

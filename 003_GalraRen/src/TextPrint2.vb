@@ -171,6 +171,7 @@ Public Class TextPrint2
                     varStart = i + 1
                 End If
                 e.HasMorePages = varStart <= MySplitLine.GetUpperBound(0)
+                varFormat.Dispose()
                 Exit Sub
             Else
                 varChar = 0
@@ -178,6 +179,7 @@ Public Class TextPrint2
                 e.HasMorePages = False
             End If
         Next
+        varFormat.Dispose()
     End Sub
 
     ''' <summary>
@@ -361,12 +363,14 @@ Public Class TextPrint3
                     varStart = j + 1
                 End If
                 e.HasMorePages = varStart <= MySplitLine.GetUpperBound(0)
+                varFormat.Dispose()
                 Exit Sub
             Else
                 varChar = 0
                 e.HasMorePages = False
             End If
         Next
+        varFormat.Dispose()
     End Sub
 
     Private Function checkBold(ByVal varString As String, ByVal startFont As Font) As String(,)

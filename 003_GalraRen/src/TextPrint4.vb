@@ -138,12 +138,14 @@ Public Class TextPrint4
 					varStart = k + 1
 				End If
 				e.HasMorePages = varStart <= MySplitLine.GetUpperBound(0)
+				strFormat.Dispose()
 				Return
 			Else
 				varChar = 0
 				e.HasMorePages = False
 			End If
 		Next k
+		strFormat.Dispose()
 	End Sub
 
 	Private Function checkBold(ByVal varString As String, ByVal startFont As Font) As String(,)
