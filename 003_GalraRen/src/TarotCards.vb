@@ -73,16 +73,18 @@ Module TarotCards
 
             Next i
 
-            printCardsMeanings.Print()
+            Try
+                printCardsMeanings.Print()
+            Finally
+                ' This disposes every picture added in the loop, so none of those images may be used
+                ' after printing. It runs also when printing fails, so the parent is enabled again.
+                printCardsMeanings.DisposeAllArrayResources()
+                printCardsMeanings.Dispose()
+                printCardsMeanings = Nothing
 
-            ' This disposes every picture added in the loop, so none of those images may be used
-            ' after printing.
-            printCardsMeanings.DisposeAllArrayResources()
-            printCardsMeanings.Dispose()
-            printCardsMeanings = Nothing
-
-            DisposeFormPleaseWaitWindow()
-            parentForm.Enabled = True
+                DisposeFormPleaseWaitWindow()
+                parentForm.Enabled = True
+            End Try
         End If
 
     End Sub
@@ -109,6 +111,7 @@ Module TarotCards
         ' output is not written on this path, so callers keep whatever string they passed in.
         If Not (iSelectedCards = iTotalSelectableCards) Then
             SaveChosenCardSelectionDataToWriteFileOrReturnString = 0
+            rtbFileWriter.Dispose()
             Exit Function
         End If
 
@@ -273,11 +276,13 @@ Module TarotCards
 
         If strTextData.Length <= 0 Then
             WriteRichTextFileToPath = 0
+            rtbStream.Dispose()
             Exit Function
         End If
 
         If strFilePath.Length <= 0 Then
             WriteRichTextFileToPath = 0
+            rtbStream.Dispose()
             Exit Function
         End If
 
