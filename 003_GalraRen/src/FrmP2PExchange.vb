@@ -22,6 +22,7 @@ Public Class FrmP2PExchange
     ''' connection.
     ''' </summary>
     Friend WithEvents BGWorkerP2PFileServer As New System.ComponentModel.BackgroundWorker
+    Private Shared ReadOnly objServeClientThreadsLock As New Object
 
     'For the files group/section.
     Public intFilesLimitInGroup As Integer = 10 '10 files in a group.
@@ -337,11 +338,13 @@ DisconnectExchange:
             ' The send routines take the client ByRef and may close it and set it to Nothing. That
             ' is why it is checked here before the next read.
             If (objTcpClient Is Nothing) Then Exit Sub
-            If (objTcpClient.Connected = False) Then Exit Sub
+            If (objTcpClient.Connected = False) Then Exit Do
 
             Try
                 intBytesReceived = stream.Read(dataEnc, 0, dataEnc.Length)
+                strDataReceived = System.Text.Encoding.Default.GetString(dataEnc, 0, intBytesReceived)
             Catch ex As Exception
+                intBytesReceived = 0
             End Try
         Loop
 
@@ -441,7 +444,13 @@ DisconnectExchange:
         End If
 
         'Else, build the base64 encoded Xml file message and send it.
-        Dim filebytes() As Byte = System.IO.File.ReadAllBytes(GetSharedFilesFolderPath() & strFilename)
+        ' A file removed, renamed or locked since indexing gets the not-found reply too.
+        Dim filebytes() As Byte
+        Try
+            filebytes = System.IO.File.ReadAllBytes(GetSharedFilesFolderPath() & strFilename)
+        Catch ex As Exception
+            Call modp2pfunctions1.TcpSendFileDataInChunks(objTcpClient, STR_RESULTFILENOTFOUND) : Exit Sub
+        End Try
         Dim filedatastr As String = modp2pfunctions1.EncodeToBase64StringMSDN(filebytes)
         Dim filedatastrHash As String = modp2pfunctions1.GetMD5HashDataFromCommonString(filedatastr)
 
@@ -1156,14 +1165,19 @@ LoopNext:
             Me.Invoke(ClearLeftoverFileItemsSafe)
         Catch ex As Exception
         End Try
-        'If there are already too many connections, we will just break silently.
-        If (intActiveFileServeClientThreads >= intMaxFileServeClientThreads) Then Exit Sub
-        'Else, serve this connection.
-        intActiveFileServeClientThreads += 1
-        ' At intMaxFileServeClientThreads the connection is not served and no reply is sent. The
-        ' count is raised before serving and lowered after it, and never goes below 0.
+        ' Serving threads check and change the count under one lock.
+        SyncLock objServeClientThreadsLock
+            'If there are already too many connections, we will just break silently.
+            If (intActiveFileServeClientThreads >= intMaxFileServeClientThreads) Then DisposeTcpClientConnection(objTcpClient) : Exit Sub
+            'Else, serve this connection.
+            intActiveFileServeClientThreads += 1
+        End SyncLock
+        ' At intMaxFileServeClientThreads the connection is closed unserved and no reply is sent.
+        ' The count is raised before serving and lowered after it, and never goes below 0.
         ProcessTCPClientCommands(objTcpClient)
-        If intActiveFileServeClientThreads > 0 Then intActiveFileServeClientThreads -= 1
+        SyncLock objServeClientThreadsLock
+            If intActiveFileServeClientThreads > 0 Then intActiveFileServeClientThreads -= 1
+        End SyncLock
     End Sub
 
     ''' <summary>

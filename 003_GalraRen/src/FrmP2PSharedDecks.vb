@@ -51,6 +51,8 @@ Public Class FrmP2PSharedDecks
     End Sub
 
     Private Sub CmdImportDecks_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdImportDecks.Click
+        ' The running import still reads the dialog's file list and drives the progress window.
+        If threadImportFilesObj IsNot Nothing AndAlso threadImportFilesObj.IsAlive Then Exit Sub
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
 
@@ -64,9 +66,9 @@ Public Class FrmP2PSharedDecks
                 Exit Sub
             End If
 
-            ' This only warns and does not abort. ImportFiles itself stops after the limit, so
-            ' with a limit of 10 and 12 files selected, only the first 10 are examined.
-            If OpenFileDialog1.FileNames.Length >= intSharedFilesNumbersLimit Then
+            ' This only warns and does not abort. ImportFiles itself stops at the limit, so with
+            ' a limit of 10, 2 decks shared and 12 files selected, only the first 8 are examined.
+            If OpenFileDialog1.FileNames.Length + sharedfilesArray.Count() > intSharedFilesNumbersLimit Then
                 Dim tsmAddListViewFileSinglestr As String = "Only < " & intSharedFilesNumbersLimit & " > numbers of files can be shared due to Database overpopulation issues. Files exceeding this limit shall be simply discarded."
                 MsgBox(tsmAddListViewFileSinglestr, MsgBoxStyle.Exclamation, "Only " & intSharedFilesNumbersLimit & " numbers of files can be shared.")
             End If
@@ -94,17 +96,19 @@ Public Class FrmP2PSharedDecks
         Dim iSuccessfullIterations As Integer = 0
         If OpenFileDialog1.FileNames.Length > 0 Then
 
-            DisplayFormProgressWindow()
+            ' The progress window is made and driven on the UI thread, through Invoke.
+            Me.Invoke(New MethodInvoker(AddressOf DisplayFormProgressWindow))
             Dim iTotalSelected As Integer = 0
             iTotalSelected = OpenFileDialog1.FileNames.Length
+            Dim iAlreadyShared As Integer = sharedfilesArray.Count()
             ' The progress maximum is the smaller of the selection size and the limit, matching
-            ' how many files the loop can visit.
+            ' how many files the loop can visit when no deck is shared yet.
             If iTotalSelected < intSharedFilesNumbersLimit Then
-                tmpFormProgressWindow.ProgressBar1.Maximum = iTotalSelected
+                tmpFormProgressWindow.Invoke(New MethodInvoker(Sub() tmpFormProgressWindow.ProgressBar1.Maximum = iTotalSelected))
             Else
-                tmpFormProgressWindow.ProgressBar1.Maximum = intSharedFilesNumbersLimit
+                tmpFormProgressWindow.Invoke(New MethodInvoker(Sub() tmpFormProgressWindow.ProgressBar1.Maximum = intSharedFilesNumbersLimit))
             End If
-            tmpFormProgressWindow.ProgressBar1.Minimum = 0
+            tmpFormProgressWindow.Invoke(New MethodInvoker(Sub() tmpFormProgressWindow.ProgressBar1.Minimum = 0))
 
             ' The upper bound is inclusive. Both exit branches stop at i = iTotalSelected, which
             ' is one past the last file name.
@@ -115,9 +119,9 @@ Public Class FrmP2PSharedDecks
                     Exit For
                 End If
 
-                ' This counts every file visited, including invalid ones. The limit therefore caps
-                ' files examined, not files actually imported.
-                If iSuccessfullIterations >= intSharedFilesNumbersLimit Then
+                ' This counts every file visited, including invalid ones, on top of the decks
+                ' already shared. The limit therefore caps files examined, not files imported.
+                If iAlreadyShared + iSuccessfullIterations >= intSharedFilesNumbersLimit Then
                     Exit For
                 End If
 
@@ -130,7 +134,10 @@ Public Class FrmP2PSharedDecks
                     End If
                 End If
 
-                tmpFormProgressWindow.ProgressBar1.Increment(1)
+                Try
+                    tmpFormProgressWindow.Invoke(New MethodInvoker(Sub() tmpFormProgressWindow.ProgressBar1.Increment(1)))
+                Catch ex As Exception
+                End Try
                 iSuccessfullIterations += 1
 
                 ' Adds 100 ms per file, so 10 files take at least one second.
@@ -141,8 +148,12 @@ Public Class FrmP2PSharedDecks
             DisposeProgressWindow()
         End If
 
-        ' Reindexes after the import so the new files appear in the list and in the count.
-        Me.Invoke(tmpRefreshSharedFilesSafe, True)
+        ' Reindexes after the import so the new files appear in the list and in the count. Once
+        ' the window is closed, and so disposed, Invoke throws and the refresh is skipped.
+        Try
+            Me.Invoke(tmpRefreshSharedFilesSafe, True)
+        Catch ex As Exception
+        End Try
 
     End Sub
 

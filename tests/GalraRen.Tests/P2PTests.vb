@@ -89,6 +89,7 @@ Public Class P2PTests
             myPeerGUID = ""
             boolIsConnectedToCentralServer = False
             iTotalSharedFileSizeLimit = "10485760"
+            intSharedFilesNumbersLimit = 10
             DeleteDeckFolders()
         End Sub
     End Class
@@ -212,6 +213,15 @@ Public Class P2PTests
             fakePeer.Stop()
             Assert.Contains("The downloaded file data was corrupt", dl.RTBStatus.Text)
             Assert.False(File.Exists(strSaved))
+
+            ' A shared deck gone from the folder since indexing is answered with "not found", and
+            ' the file server goes on serving.
+            File.Delete(strShared)
+            deck.PeerActivePort = CStr(myDefaultPort)
+            deck.FileGUID = CStr(sharedfilesGuidsArray(0))
+            dl.TxtDeckTitle.Clear()
+            dl.CmdBeginDownload.PerformClick()
+            DialogAnswers.WaitFor(Function() dl.TxtDeckTitle.Text.Contains("not found") AndAlso intActiveFileServeClientThreads = 0)
         End Using
     End Sub
 
@@ -230,6 +240,9 @@ Public Class P2PTests
             iTotalSharedFileSizeLimit = CStr(New FileInfo(strLarge).Length - 1)
             Using dialogs As New DialogAnswers(String.Join(" ", {strDeck, strUntitled, strLarge, strNotZip}.Select(Function(f) """" & f & """")))
                 sd.CmdImportDecks.PerformClick()
+                ' The progress window belongs to the UI thread.
+                DialogAnswers.WaitFor(Function() isProgressWindowDisplayed)
+                Assert.False(tmpFormProgressWindow.InvokeRequired)
                 DialogAnswers.WaitFor(Function() Not sd.threadImportFilesObj.IsAlive)
             End Using
             Application.DoEvents()
@@ -248,6 +261,26 @@ Public Class P2PTests
             Assert.False(File.Exists(GetSharedFilesFolderPath() & "sun.zip"))
             Assert.Equal({Path.GetFileName(strDeck)}, sharedfilesArray.Cast(Of String)())
             Assert.Equal({Path.GetFileName(strDeck)}, sd.LVSharedDecks.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+
+            ' Decks already shared count against the limit: one shared and a limit of two take in
+            ' one of two new decks.
+            intSharedFilesNumbersLimit = 2
+            Dim strNew() As String = {p.MakeDeckZip("Star Deck"), p.MakeDeckZip("Sun Deck")}
+            Using dialogs As New DialogAnswers(String.Join(" ", strNew.Select(Function(f) """" & f & """")))
+                sd.CmdImportDecks.PerformClick()
+                DialogAnswers.WaitFor(Function() Not sd.threadImportFilesObj.IsAlive)
+            End Using
+            Assert.Equal(2, sharedfilesArray.Count)
+
+            ' The window closed while an import runs on its thread (here a task, whose exceptions
+            ' are kept) lets the import finish, with no exception escaping the thread.
+            intSharedFilesNumbersLimit = 10
+            Dim import As Threading.Tasks.Task = Threading.Tasks.Task.Run(AddressOf sd.ImportFiles)
+            DialogAnswers.WaitFor(Function() isProgressWindowDisplayed)
+            sd.CmdClose.PerformClick()
+            DialogAnswers.WaitFor(Function() import.IsCompleted)
+            Assert.Null(import.Exception)
+            Assert.True(File.Exists(GetSharedFilesFolderPath() & Path.GetFileName(strNew(1))))
         End Using
     End Sub
 
