@@ -238,7 +238,7 @@ Public Class FrmP2PDownloadDeck
         xmlString = P2P_AddNewChildElementInPrimaryElementWithValue(xmlString, STR_COMMANDTAG, STR_PEERGUIDTAGNAME, myPeerGUID)
 
         xmlString = P2P_AddNewChildElementInPrimaryElementWithValue(xmlString, STR_COMMANDTAG, STR_PEERIPADDRTAGNAME, myWANIPAddress)
-        xmlString = P2P_AddNewChildElementInPrimaryElementWithValue(xmlString, STR_COMMANDTAG, STR_PEERLANIPADDRESSTAGNAME, myLANIPAddress.ToString)
+        xmlString = P2P_AddNewChildElementInPrimaryElementWithValue(xmlString, STR_COMMANDTAG, STR_PEERLANIPADDRESSTAGNAME, If(myLANIPAddress Is Nothing, "", myLANIPAddress.ToString))
         xmlString = P2P_AddNewChildElementInPrimaryElementWithValue(xmlString, STR_COMMANDTAG, STR_PEERPORTNUMBERTAGNAME, myDefaultPort)
 
         If BGWorkerDownloadTarotDeckFile.CancellationPending = True Then
@@ -249,7 +249,12 @@ Public Class FrmP2PDownloadDeck
         ' Text is encoded with Encoding.Default, the ANSI code page, and every reply below is
         ' decoded the same way.
         bytebuffer = System.Text.Encoding.Default.GetBytes(xmlString)
-        objNetStream.Write(bytebuffer, 0, bytebuffer.Length)
+        Try
+            objNetStream.Write(bytebuffer, 0, bytebuffer.Length)
+        Catch ex As Exception
+            DisposeTcpClientConnection(TcpClientObj)
+            Return 0
+        End Try
 
 
         ' The size reply must arrive within 10 s in a single Read of up to 2049 bytes, since ReDim
@@ -334,6 +339,8 @@ Public Class FrmP2PDownloadDeck
 
         Try
             Me.Invoke(enableAbortButtonDel, New Object() {True})
+            ' The bar counts percent while downloading; decoding below sets it to the chunk count.
+            Me.Invoke(setProgressBarValuesDel, New Object() {0, 100})
         Catch ex As Exception
         End Try
 
@@ -658,7 +665,12 @@ Public Class FrmP2PDownloadDeck
         End If
 
         bytebuffer = System.Text.Encoding.Default.GetBytes(xmlString)
-        objNetStream.Write(bytebuffer, 0, bytebuffer.Length)
+        Try
+            objNetStream.Write(bytebuffer, 0, bytebuffer.Length)
+        Catch ex As Exception
+            DisposeTcpClientConnection(TcpClientObj)
+            Return 0
+        End Try
 
         Dim stringReceived As String = ""
         Dim childDataString As String = ""
@@ -797,6 +809,11 @@ Public Class FrmP2PDownloadDeck
             Catch ex As Exception
                 Exit While
             End Try
+            ' Zero bytes means the peer closed the connection; the data so far then fails the MD5
+            ' check.
+            If intBytes <= 0 Then
+                Exit While
+            End If
 
             ' Control markers are expected as short reads, so only reads no longer than the marker
             ' are decoded and searched. The abort marker discards everything received so far.
@@ -807,13 +824,14 @@ Public Class FrmP2PDownloadDeck
                 End If
             End If
 
-            ' The completion marker ends the loop before the read is added, so the marker text
+            ' The completion marker at the end of a read ends the loop. It may arrive joined to the
+            ' last chunk, so its bytes are cleared before the read is added and the marker text
             ' never reaches the decoded data.
-            If intBytes <= STR_SENDCOMPLETIONMESSAGE.Length Then
-                Dim resultPacketStr As String = System.Text.Encoding.Default.GetString(bytes)
-                If InStringIsMatch(resultPacketStr, STR_SENDCOMPLETIONMESSAGE) = True Then
-                    Exit While
-                End If
+            Dim resultPacketStr As String = System.Text.Encoding.Default.GetString(bytes, 0, intBytes)
+            Dim boolCompleted As Boolean = resultPacketStr.EndsWith(STR_SENDCOMPLETIONMESSAGE, StringComparison.Ordinal)
+            If boolCompleted Then
+                intBytes -= System.Text.Encoding.Default.GetByteCount(STR_SENDCOMPLETIONMESSAGE)
+                Array.Clear(bytes, intBytes, bytes.Length - intBytes)
             End If
 
 
@@ -829,6 +847,7 @@ Public Class FrmP2PDownloadDeck
                 Catch ex As Exception
                 End Try
             End If
+            If boolCompleted Then Exit While
         End While
 
         Try

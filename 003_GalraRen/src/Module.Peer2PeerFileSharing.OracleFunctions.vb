@@ -44,7 +44,7 @@ Module modp2pfunctions1
             myPeerGUID = thisguiddata
         End If
         Dim strBuffer As String = BuildHttpPostString(STR_PEERREQUESTREGISTER, "true", STR_PEERUSERNAME, strActiveUserName, STR_PEERGUID, myPeerGUID, STR_PEERWANIPADDRESS, myWANIPAddress, STR_MYACTIVEPORTNUMBER, String.Format("{0}", myDefaultPort), _
-                                                      STR_PEERLANIPADDRESS, myLANIPAddress.ToString)
+                                                      STR_PEERLANIPADDRESS, If(myLANIPAddress Is Nothing, "", myLANIPAddress.ToString))
         Dim strResult As String = modp2pfunctions1.start_post(myDefaultServerAddr, strBuffer)
         If strResult.Length <= 0 Then
             Return 0
@@ -741,17 +741,16 @@ myPeerGUID, STR_SEARCHKEYWORD, strKeyword)
             If totreadbytes <= 0 Then
                 Exit While
             End If
-            ' The marker is looked for only in reads no longer than the marker itself. Any longer
-            ' read is stored as data.
-            If totreadbytes <= modGlobalP2P.STR_SENDCOMPLETIONMESSAGE.Length Then
-                Dim strReadValue As String = Text.Encoding.Default.GetString(buffer)
-                If InStringIsMatch(strReadValue, modGlobalP2P.STR_SENDCOMPLETIONMESSAGE) Then
-                    Exit While
-                End If
-            End If
+            ' The marker is looked for at the end of every read, since it may arrive joined to the
+            ' last chunk; it is cut off, and only the bytes read before it are stored as data.
+            Dim strReadValue As String = Text.Encoding.Default.GetString(buffer, 0, totreadbytes)
+            Dim boolCompleted As Boolean = strReadValue.EndsWith(modGlobalP2P.STR_SENDCOMPLETIONMESSAGE, StringComparison.Ordinal)
+            If boolCompleted Then totreadbytes -= Text.Encoding.Default.GetByteCount(modGlobalP2P.STR_SENDCOMPLETIONMESSAGE)
+            ReDim Preserve buffer(totreadbytes - 1)
             If totreadbytes > 0 Then
                 returnArray.Add(buffer)
             End If
+            If boolCompleted Then Exit While
 
         End While
         Return returnArray
@@ -776,15 +775,18 @@ myPeerGUID, STR_SEARCHKEYWORD, strKeyword)
             Catch exp As Exception
 
             End Try
-            If totreadbytes <= modGlobalP2P.STR_SENDCOMPLETIONMESSAGE.Length Then
-                Dim strReadValue As String = Text.Encoding.Default.GetString(buffer)
-                If InStringIsMatch(strReadValue, modGlobalP2P.STR_SENDCOMPLETIONMESSAGE) Then
-                    Exit While
-                End If
+            ' Zero bytes means the peer closed the socket or the receive failed.
+            If totreadbytes <= 0 Then
+                Exit While
             End If
-            If buffer.Length > 0 Then
+            Dim strReadValue As String = Text.Encoding.Default.GetString(buffer, 0, totreadbytes)
+            Dim boolCompleted As Boolean = strReadValue.EndsWith(modGlobalP2P.STR_SENDCOMPLETIONMESSAGE, StringComparison.Ordinal)
+            If boolCompleted Then totreadbytes -= Text.Encoding.Default.GetByteCount(modGlobalP2P.STR_SENDCOMPLETIONMESSAGE)
+            ReDim Preserve buffer(totreadbytes - 1)
+            If totreadbytes > 0 Then
                 returnArray.Add(buffer)
             End If
+            If boolCompleted Then Exit While
 
         End While
         Return returnArray

@@ -55,6 +55,32 @@ Public Class P2PTests
             Return zip
         End Function
 
+        ''' <summary>
+        ''' A peer on a free port of 127.0.0.1 that writes each part 200 ms apart, having read what
+        ''' was sent to it, and then closes or waits for the other side to close.
+        ''' </summary>
+        Public Shared Function FakePeer(ByVal closeAtEnd As Boolean, ByVal ParamArray parts() As String) As Integer
+            Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
+            listener.Start()
+            FakePeer = CType(listener.LocalEndpoint, IPEndPoint).Port
+            Threading.Tasks.Task.Run(
+                Sub()
+                    Using client As Sockets.TcpClient = listener.AcceptTcpClient(), stream As Sockets.NetworkStream = client.GetStream()
+                        listener.Stop()
+                        For Each part As String In parts
+                            Threading.Thread.Sleep(200)
+                            If stream.DataAvailable Then stream.Read(New Byte(16385) {}, 0, 16386)
+                            stream.Write(System.Text.Encoding.Default.GetBytes(part), 0, System.Text.Encoding.Default.GetByteCount(part))
+                        Next
+                        If Not closeAtEnd Then stream.Read(New Byte(0) {}, 0, 1)
+                    End Using
+                End Sub)
+        End Function
+
+        Public Shared Function Joined(ByVal chunks As ArrayList) As String
+            Return String.Concat(chunks.Cast(Of Byte())().Select(Function(b) System.Text.Encoding.Default.GetString(b)))
+        End Function
+
         ''' <summary>The exchange window opened as the navigation bar opens it, not connected.</summary>
         Public Function OpenExchangeWindow() As FrmP2PExchange
             TmpFrmP2PExchangeWindow = New FrmP2PExchange()
@@ -195,24 +221,39 @@ Public Class P2PTests
             Dim strReply As String = P2P_BuildFreshNewXmlString().Replace("</PEERDATA>",
                 "<" & STR_P2PMD5HASHOFBASE64ENCODEDFILEDATA & ">" & GetMD5HashDataFromCommonString(strBase64 & "x") & "</" & STR_P2PMD5HASHOFBASE64ENCODEDFILEDATA & ">" &
                 "<" & STR_P2PREQUESTFILEDOWNLOAD & "><![CDATA[" & strBase64 & "]]></" & STR_P2PREQUESTFILEDOWNLOAD & "></PEERDATA>")
-            Dim fakePeer As New Sockets.TcpListener(IPAddress.Loopback, 0)
-            fakePeer.Start()
-            deck.PeerActivePort = CStr(CType(fakePeer.LocalEndpoint, IPEndPoint).Port)
-            Dim serve As Threading.Tasks.Task = Threading.Tasks.Task.Run(
-                Sub()
-                    Using client As Sockets.TcpClient = fakePeer.AcceptTcpClient(), stream As Sockets.NetworkStream = client.GetStream()
-                        stream.Read(New Byte(16385) {}, 0, 16386)
-                        For Each part As String In {CStr(strReply.Length), strReply, STR_SENDCOMPLETIONMESSAGE}
-                            Threading.Thread.Sleep(200)
-                            stream.Write(System.Text.Encoding.Default.GetBytes(part), 0, System.Text.Encoding.Default.GetByteCount(part))
-                        Next
-                    End Using
-                End Sub)
+            deck.PeerActivePort = CStr(P2PSession.FakePeer(True, CStr(strReply.Length), strReply, STR_SENDCOMPLETIONMESSAGE))
             dl.CmdBeginDownload.PerformClick()
-            DialogAnswers.WaitFor(Function() serve.IsCompleted AndAlso Not dl.BGWorkerDownloadTarotDeckFile.IsBusy)
-            fakePeer.Stop()
+            DialogAnswers.WaitFor(Function() Not dl.BGWorkerDownloadTarotDeckFile.IsBusy)
             Assert.Contains("The downloaded file data was corrupt", dl.RTBStatus.Text)
             Assert.False(File.Exists(strSaved))
+
+            ' A peer that closes the connection before the end fails the download too.
+            dl.RTBStatus.Clear()
+            deck.PeerActivePort = CStr(P2PSession.FakePeer(True, CStr(strReply.Length), strReply.Substring(0, 100)))
+            dl.CmdBeginDownload.PerformClick()
+            DialogAnswers.WaitFor(Function() Not dl.BGWorkerDownloadTarotDeckFile.IsBusy)
+            Assert.Contains("The downloaded file data was corrupt", dl.RTBStatus.Text)
+
+            ' The completion marker also ends the transfer when it arrives joined to the data.
+            strReply = strReply.Replace(GetMD5HashDataFromCommonString(strBase64 & "x"), GetMD5HashDataFromCommonString(strBase64))
+            deck.PeerActivePort = CStr(P2PSession.FakePeer(False, CStr(strReply.Length), strReply & STR_SENDCOMPLETIONMESSAGE))
+            clock.Restart()
+            dl.CmdBeginDownload.PerformClick()
+            DialogAnswers.WaitFor(Function() Not dl.BGWorkerDownloadTarotDeckFile.IsBusy)
+            Assert.Equal(File.ReadAllBytes(strShared), File.ReadAllBytes(strSaved))
+            Assert.True(clock.Elapsed < TimeSpan.FromSeconds(10))
+
+            ' A reply is kept to the bytes sent, also when the marker is joined to its last piece,
+            ' and ends when the peer closes without the marker.
+            Using client As New Sockets.TcpClient("127.0.0.1", P2PSession.FakePeer(False, "Moon ", "Deck" & STR_SENDCOMPLETIONMESSAGE))
+                Assert.Equal("Moon Deck", P2PSession.Joined(TcpReceiveFileDataInChunks(client)))
+            End Using
+            Using client As New Sockets.TcpClient("127.0.0.1", P2PSession.FakePeer(True, "Moon"))
+                Dim socket As Sockets.Socket = client.Client
+                Dim receive As Threading.Tasks.Task(Of ArrayList) = Threading.Tasks.Task.Run(Function() ReceiveFileDataInChunks(socket))
+                Assert.True(receive.Wait(5000))
+                Assert.Equal("Moon", P2PSession.Joined(receive.Result))
+            End Using
 
             ' A shared deck gone from the folder since indexing is answered with "not found", and
             ' the file server goes on serving.
