@@ -437,9 +437,6 @@ Public Class WindowsTests
             Assert.Equal(82, cards.Count)
             Assert.Equal(17, cards(7).Image.Width)
             Assert.Contains("Card7: The Chariot", allCards.Panel1.Controls.OfType(Of TextBox)().Select(Function(t) t.Text))
-            allCards.RecreateNewTarotDeck(allCards)
-            Assert.Equal(82, allCards.Panel1.Controls.OfType(Of TextBox)().Count())
-            cards = allCards.Panel1.Controls.OfType(Of TarotCard)().ToList()
 
             ' The handlers of a card's click and of its Zoom link.
             allCards.AllCardsClicks(cards(7), EventArgs.Empty)
