@@ -149,10 +149,11 @@ Public Class FrmP2PSharedDecks
         End If
 
         ' Reindexes after the import so the new files appear in the list and in the count. Once
-        ' the window is closed, and so disposed, Invoke throws and the refresh is skipped.
+        ' the window is closed, and so disposed, Invoke throws and only the index is rebuilt.
         Try
             Me.Invoke(tmpRefreshSharedFilesSafe, True)
         Catch ex As Exception
+            ReindexFilesInSharedFolder()
         End Try
 
     End Sub

@@ -322,6 +322,7 @@ Public Class P2PTests
             DialogAnswers.WaitFor(Function() import.IsCompleted)
             Assert.Null(import.Exception)
             Assert.True(File.Exists(GetSharedFilesFolderPath() & Path.GetFileName(strNew(1))))
+            Assert.Contains(Path.GetFileName(strNew(1)), sharedfilesArray.Cast(Of String)())
         End Using
     End Sub
 
