@@ -90,9 +90,7 @@ Public Class FrmTarotHistory
         i = 0
         ' Length 5 gives a loop over indices 0 to 4.
         intHistoryLenBound = arrTarotHistoryRecNumb.Length
-        If intHistoryLenBound >= 0 Then
-            intHistoryLenBound -= 1
-        End If
+        intHistoryLenBound -= 1
 
         For i = 0 To intHistoryLenBound
             ' A record number of Nothing or an empty string ends the listing, so rows after it are
