@@ -7,8 +7,8 @@ Public Class FrmDBShuffleRecordsEditor
     ''' database path is active or the file gives no records, and 1 when the user declines, cancels
     ''' or the import completes.
     ''' </summary>
-    Public Function ImportTarotTableFromXmlDocument() As Integer
-        ImportTarotTableFromXmlDocument = 0
+    Public Function ImportOracleAnswersTableFromXmlDocument() As Integer
+        ImportOracleAnswersTableFromXmlDocument = 0
         Dim strTemp1 As String = ""
         Dim iTemp1 As Integer = 0
         Dim iTemp2 As Integer = 0
@@ -457,7 +457,7 @@ Public Class FrmDBShuffleRecordsEditor
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        Call ImportTarotTableFromXmlDocument()
+        Call ImportOracleAnswersTableFromXmlDocument()
     End Sub
 
 End Class
