@@ -189,7 +189,7 @@ Public Class FrmDBShuffleRecordsEditor
         isDBOracleAnswersEditorWindowOpened = False
     End Sub
 
-    Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Call CloseFrmDBOracleAnswersEditorWindow()
     End Sub
 
