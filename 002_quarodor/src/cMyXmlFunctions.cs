@@ -854,10 +854,9 @@ namespace quarodor
 
         /// <summary>
         /// The attribute is created in xmlDoc, so elementname must belong to that same document, or
-        /// Append throws and 0 is returned. The strElementName parameter is used as the attribute
-        /// name.
+        /// Append throws and 0 is returned.
         /// </summary>
-        public static int Xml_WritePrimaryElementOneAttribute(XmlDocument xmlDoc, System.Xml.XmlElement elementname, string strElementName, string strElementValue)
+        public static int Xml_WritePrimaryElementOneAttribute(XmlDocument xmlDoc, System.Xml.XmlElement elementname, string strAttributeName, string strAttributeValue)
         {
             if (xmlDoc == null) return 0;
             // Returns 1 on success and 0 on any failure, including a document with no content.
@@ -865,8 +864,8 @@ namespace quarodor
                 return 0;
             try
             {
-                XmlAttribute xmlAttrib_ThisAttrib = xmlDoc.CreateAttribute(strElementName);
-                xmlAttrib_ThisAttrib.Value = strElementValue;
+                XmlAttribute xmlAttrib_ThisAttrib = xmlDoc.CreateAttribute(strAttributeName);
+                xmlAttrib_ThisAttrib.Value = strAttributeValue;
 
 
                 elementname.Attributes.Append(xmlAttrib_ThisAttrib);
