@@ -126,14 +126,14 @@ Module TarotDecks
         Dim strTarotDeckBaseFolder As String
         strTarotDeckBaseFolder = GetTarotDeckBaseFolder()
 
-        Dim strSelectedTarotDeckCardImageFileName As String
+        Dim strSelectedTarotDeckTitle As String
         Dim strSelectedTarotDeckCardImageFilePath As String
         Dim strSelectedTarotDeckBaseFolder As String
         strSelectedTarotDeckBaseFolder = ""
         strSelectedTarotDeckCardImageFilePath = ""
-        strSelectedTarotDeckCardImageFileName = ""
+        strSelectedTarotDeckTitle = ""
         ' The first output receives the deck title, which is not used here.
-        nDeckCheckCode = UseAValidTarotDeck(strSelectedTarotDeckCardImageFileName, strSelectedTarotDeckBaseFolder)
+        nDeckCheckCode = UseAValidTarotDeck(strSelectedTarotDeckTitle, strSelectedTarotDeckBaseFolder)
         If (nDeckCheckCode = -1) Then
             'Default resource image'
             Return My.Resources.nodeckimage
@@ -169,12 +169,12 @@ Module TarotDecks
 
         Dim strSelectedTarotDeckBaseFolder As String
         Dim strSelectedTarotDeckCardImageFilePath As String
-        Dim strSelectedTarotDeckCardImageFileName As String
+        Dim strSelectedTarotDeckTitle As String
 
         strSelectedTarotDeckBaseFolder = ""
         strSelectedTarotDeckCardImageFilePath = ""
-        strSelectedTarotDeckCardImageFileName = ""
-        nDeckCheckCode = UseAValidTarotDeck(strSelectedTarotDeckCardImageFileName, strSelectedTarotDeckBaseFolder)
+        strSelectedTarotDeckTitle = ""
+        nDeckCheckCode = UseAValidTarotDeck(strSelectedTarotDeckTitle, strSelectedTarotDeckBaseFolder)
         If (nDeckCheckCode = -1) Then
             'Default resource image'
             Return My.Resources.nodeckimage
@@ -215,12 +215,12 @@ Module TarotDecks
         strTarotDeckBaseFolder = GetTarotDeckBaseFolder()
 
         Dim strSelectedTarotDeckBaseFolder As String
-        Dim strSelectedTarotDeckCardImageFileName As String
+        Dim strSelectedTarotDeckTitle As String
 
         strSelectedTarotDeckBaseFolder = ""
         myResultCardImageFilePath = ""
-        strSelectedTarotDeckCardImageFileName = ""
-        nDeckCheckCode = UseAValidTarotDeck(strSelectedTarotDeckCardImageFileName, strSelectedTarotDeckBaseFolder)
+        strSelectedTarotDeckTitle = ""
+        nDeckCheckCode = UseAValidTarotDeck(strSelectedTarotDeckTitle, strSelectedTarotDeckBaseFolder)
         If (nDeckCheckCode = -1) Then
             Return ""
         End If
