@@ -1,5 +1,5 @@
 ''' <summary>
-''' "Please wait" window. DisplayFormPleaseWaitWindow (module2.2.vb) creates it and runs ShowDialog
+''' "Please wait" window. DisplayFormPleaseWaitWindow (Module2.vb) creates it and runs ShowDialog
 ''' on a worker thread; the UI thread closes it by raising isPleaseWaitFormDisposeRequired and
 ''' calling ThisThreadCloseWaitWindow. A timer on the window's own thread also watches that flag,
 ''' so a close asked for before the window was shown still closes it once it is up.

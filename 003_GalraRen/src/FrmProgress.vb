@@ -1,5 +1,5 @@
 ''' <summary>
-''' Modeless progress window (DisplayFormProgressWindow / DisposeProgressWindow in module2.2.vb).
+''' Modeless progress window (DisplayFormProgressWindow / DisposeProgressWindow in Module2.vb).
 ''' Callers drive ProgressBar1 directly. The window keeps isProgressWindowDisplayed in step with
 ''' its lifetime.
 ''' </summary>
