@@ -152,7 +152,7 @@ Public Class TextPrint4
 
 		Dim varReturn(3, 1) As String
 		Dim varBold As FontStyle = FontStyle.Regular
-		Dim varStart As Integer = CInt(-1)
+		Dim varStart As Integer = -1
 		varReturn(0, 0) = "" '  Text
 		varReturn(1, 0) = varBold ' Style
 		varReturn(2, 0) = varStart  'Start
