@@ -4,11 +4,9 @@ Imports Microsoft.Win32
 Public Class MaintainRegistry
 
     Public Function RegCreateKey(ByVal strkeytitle As String) As RegistryKey
-        Dim createdKey As RegistryKey
         Dim masterKey As RegistryKey = Registry.CurrentUser
         ' Opens the key if it exists, else creates it; the caller must close it.
-        createdKey = masterKey.CreateSubKey(strkeytitle)
-        Return createdKey
+        Return masterKey.CreateSubKey(strkeytitle)
     End Function
 
     Public Sub WriteToRegistry(ByVal regSubKeyHandle As RegistryKey, ByVal strName As String, ByVal strValue As String)
