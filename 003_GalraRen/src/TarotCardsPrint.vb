@@ -156,16 +156,17 @@ Public Class TarotCardsPrint
             Dim intCharsFitted As Integer
             Dim intLinesFilled As Integer
 
-            ev.Graphics.MeasureString(Mid(arrayCardTexts(intCurrentCard), UpgradeZeros(g)), Font, New SizeF(iWidth, iCardAvailableSize), fmt, intCharsFitted, intLinesFilled)
+            ev.Graphics.MeasureString(Mid(arrayCardTexts(intCurrentCard), UpgradeZeros(intTextPosition)), Font, New SizeF(iWidth, iCardAvailableSize), fmt, intCharsFitted, intLinesFilled)
 
-            ev.Graphics.DrawString(Mid(arrayCardTexts(intCurrentCard), UpgradeZeros(g)), Font, Brushes.Black, rectCardPressPrint, fmt)
+            ev.Graphics.DrawString(Mid(arrayCardTexts(intCurrentCard), UpgradeZeros(intTextPosition)), Font, Brushes.Black, rectCardPressPrint, fmt)
             fmt.Dispose()
 
-            ' g becomes the 1-based Mid start of the next unprinted character; e.g. 300 characters
-            ' fitted on the first page gives g = 301, and 200 more on the next page g = 501.
-            g = UpgradeZeros(g) + intCharsFitted
+            ' intTextPosition becomes the 1-based Mid start of the next unprinted character; e.g. 300
+            ' characters fitted on the first page gives intTextPosition = 301, and 200 more on the
+            ' next page intTextPosition = 501.
+            intTextPosition = UpgradeZeros(intTextPosition) + intCharsFitted
 
-            If g <= arrayCardTexts(intCurrentCard).Length Then
+            If intTextPosition <= arrayCardTexts(intCurrentCard).Length Then
                 ev.HasMorePages = True
                 boolIsPrintingPages = True
             Else
@@ -175,12 +176,12 @@ Public Class TarotCardsPrint
                 If intCurrentCard >= arrayCardTexts.Count - 1 Then 'all the image and text has been properly printed to this page so ignore further pages for printing
                     ev.HasMorePages = False
                     boolIsPrintingPages = False 'reset the variable so all objects written to page/s and only a single time for each object(text/image)
-                    g = 0
+                    intTextPosition = 0
                     intCurrentCard = 0 'put current card back to first one
                 Else
                     ev.HasMorePages = True 'printing multiple pages
                     boolIsPrintingPages = False 'start a new page for the writing of the card image
-                    g = 0 'new text and not refer to old text
+                    intTextPosition = 0 'new text and not refer to old text
                     intCurrentCard = intCurrentCard + 1 'write the next card information
                 End If
             End If
@@ -194,15 +195,16 @@ Public Class TarotCardsPrint
             Dim intCharsFitted As Integer
             Dim intLinesFilled As Integer
 
-            ev.Graphics.MeasureString(Mid(strInitialText, UpgradeZeros(g)), Font, New SizeF(iWidth, iHeight), fmt, intCharsFitted, intLinesFilled)
+            ev.Graphics.MeasureString(Mid(strInitialText, UpgradeZeros(intTextPosition)), Font, New SizeF(iWidth, iHeight), fmt, intCharsFitted, intLinesFilled)
 
-            ev.Graphics.DrawString(Mid(strInitialText, UpgradeZeros(g)), Font, Brushes.Black, rectCardPressPrint, fmt)
+            ev.Graphics.DrawString(Mid(strInitialText, UpgradeZeros(intTextPosition)), Font, Brushes.Black, rectCardPressPrint, fmt)
             fmt.Dispose()
 
-            ' As for the cards, g becomes the 1-based Mid start of the next unprinted character.
-            g = UpgradeZeros(g) + intCharsFitted
+            ' As for the cards, intTextPosition becomes the 1-based Mid start of the next unprinted
+            ' character.
+            intTextPosition = UpgradeZeros(intTextPosition) + intCharsFitted
 
-            If g <= strInitialText.Length Then
+            If intTextPosition <= strInitialText.Length Then
                 ev.HasMorePages = True
             Else
 
@@ -216,7 +218,7 @@ Public Class TarotCardsPrint
                 ' Clearing the text sends all later pages to the card branch. Call
                 ' SetInitialPageText again before reprinting to repeat it.
                 strInitialText = ""
-                g = 0
+                intTextPosition = 0
 
             End If
 
@@ -224,7 +226,7 @@ Public Class TarotCardsPrint
 
     End Sub
 
-    Private g As Integer
+    Private intTextPosition As Integer
 
     ''' <summary>
     ''' Mid is 1-based and rejects a start of 0, so the initial offset 0 maps to position 1.
