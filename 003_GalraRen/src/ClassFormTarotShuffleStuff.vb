@@ -82,7 +82,7 @@ Public Class ClassFormTarotShuffleStuff
     ''' it. The load result is ignored, so this returns 1 even after a failed load. A form that is
     ''' not FrmTarotShuffle throws InvalidCastException.
     ''' </summary>
-    Function initializeTarotViewerStuffClassInstance(ByVal inputparentForm As System.Windows.Forms.Form) As Integer
+    Function initializeTarotShuffleStuffClassInstance(ByVal inputparentForm As System.Windows.Forms.Form) As Integer
         If inputparentForm Is Nothing Then
             Return 0
         End If

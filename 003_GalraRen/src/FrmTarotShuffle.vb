@@ -23,7 +23,7 @@ Public Class FrmTarotShuffle
         IsTarotShuffleWindowOpened = True
         FrmTarotShuffleWindow = Me
         clsTarotShuffleStuff = New ClassFormTarotShuffleStuff
-        clsTarotShuffleStuff.initializeTarotViewerStuffClassInstance(Me)
+        clsTarotShuffleStuff.initializeTarotShuffleStuffClassInstance(Me)
     End Sub
 
     ''' <summary>
