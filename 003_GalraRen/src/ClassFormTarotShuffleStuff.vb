@@ -55,15 +55,15 @@ Public Class ClassFormTarotShuffleStuff
     ''' </summary>
     Function LoadAllCardImages() As Integer
         Dim iStepCounter As Integer = 0
-        Dim img_back As Bitmap = Nothing
+        Dim imgCard As Bitmap = Nothing
         For iStepCounter = 0 To iTarotCardsLimit Step 1
-            img_back = TarotDecks.GetTarotDeckCardImageByCardNumber(iStepCounter)
-            If (img_back Is Nothing) Then
+            imgCard = TarotDecks.GetTarotDeckCardImageByCardNumber(iStepCounter)
+            If (imgCard Is Nothing) Then
                 'error when attempting image file reads
                 Return -1
             End If
 
-            CardBitmapsArrayList.Add(img_back)
+            CardBitmapsArrayList.Add(imgCard)
         Next
 
         If CardBitmapsArrayList.Count > 0 Then
