@@ -16,7 +16,7 @@ Module TarotCards
             Try
                 CommonTarotCardBitmap.Dispose()
                 CommonTarotCardBitmap = Nothing
-            Catch exception As Exception
+            Catch ex As Exception
 
             End Try
         End If
@@ -25,7 +25,7 @@ Module TarotCards
             Try
                 DailyTarotCardBitmap.Dispose()
                 DailyTarotCardBitmap = Nothing
-            Catch exception1 As Exception
+            Catch ex As Exception
 
             End Try
         End If
@@ -202,7 +202,7 @@ Module TarotCards
 
             Try
                 rtbFileWriter.SaveFile(strPathFilename, RichTextBoxStreamType.RichText)
-            Catch exception1 As Exception
+            Catch ex As Exception
                 rtbFileWriter.Dispose()
                 rtbFileWriter = Nothing
                 SaveChosenCardSelectionDataToWriteFileOrReturnString = -1
@@ -297,7 +297,7 @@ Module TarotCards
                 'path specified so save the file
                 Try
                     rtbStream.SaveFile(strFilePath, System.Windows.Forms.RichTextBoxStreamType.RichText)
-                Catch exception1 As Exception
+                Catch ex As Exception
                     rtbStream.Dispose()
                     rtbStream = Nothing
 
