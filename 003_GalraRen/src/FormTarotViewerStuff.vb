@@ -241,15 +241,13 @@ Partial Public Class FormTarotViewerStuff
         If (cardsArray Is Nothing) Then Return 0
 
         Dim objTarotCard As TarotCard
-        Dim tempImagePicture As Bitmap
 
         For iCounter = 0 To iTarotCardsLimit - 1
 
             ' Create a new reference/pointer to the current tarot card
             objTarotCard = cardsArray.Item(iCounter)
 
-            tempImagePicture = TarotDecks.GetTarotDeckCover()
-            objTarotCard.Image = tempImagePicture
+            objTarotCard.Image = TarotDecks.GetTarotDeckCover()
             objTarotCard.SizeMode = PictureBoxSizeMode.StretchImage
 
         Next iCounter
