@@ -817,10 +817,10 @@ Partial Public Class FormTarotViewerStuff
         ObjTarotCard.Image = Nothing
         ObjTarotCard.Image = newImage
 
-        ' STEP #6 Place and Shift the card into the collection space
+        ' Place and Shift the card into the collection space
         ShiftCardToCardCollectionSpace(inputCardNumber, iSelectedCards)
 
-        ' STEP #7 Place/Position the LinkLabel into the card.
+        ' Place/Position the LinkLabel into the card.
         AddLinkLabelInCard(parentForm, ObjTarotCard)
 
         ' After Adjusting the Card Number
