@@ -762,7 +762,7 @@ Partial Public Class FormTarotViewerStuff
         ' Initiate a new card reference
         ObjTarotCard = cardsArray.Item(inputCardNumber)
 
-        ' Increment iTarotChosenCards by +1
+        ' Increment iSelectedCards by +1
         ' And set up variables for game, new card is true.
         iSelectedCards += 1
 
