@@ -199,7 +199,6 @@ Partial Public Class FrmTarotFileReader
     Public Function GenerateNewFilename() As String
         Dim CurrentDT As DateTime = DateTime.Now
         Dim strFNametemp As String
-        Dim newFilename As String
         Dim CTime As TimeSpan = CurrentDT.TimeOfDay
         If CTime.Hours < 12 Then
             strFNametemp = "Time " & CTime.Hours & "-" & CTime.Minutes & "-" & CTime.Seconds & " AM"
@@ -207,8 +206,7 @@ Partial Public Class FrmTarotFileReader
             strFNametemp = "Time " & CTime.Hours & "-" & CTime.Minutes & "-" & CTime.Seconds & " PM"
         End If
         strFNametemp = strFNametemp & " -Date " & CurrentDT.ToLongDateString
-        newFilename = "Quarodor -" & strFNametemp
-        Return newFilename
+        Return "Quarodor -" & strFNametemp
     End Function
 
     ''' <summary>
