@@ -253,7 +253,7 @@ Partial Public Class FrmTarotFileReader
                 strTarotFileName1 = SaveFileDialog1.FileName
                 isTarotFileName1Filled = True
                 RTB1.Text = strInfotoSave
-                ' This runs before the length check. The caller at 932 only passes non-empty text.
+                ' This runs before the length check. The Save button only passes non-empty text.
                 IO.File.Delete(strTarotFileName1)
                 If RTB1.TextLength > 0 Then
                     If strTarotFileName1.Length > 0 Then
