@@ -86,8 +86,7 @@ Public Class FrmTenAngelicCommandments
                 If TextBox1.Text.Length > 0 Then
                     Dim astr As String = STRPRODUCTINFO1_VBCRLF
                     'Printing...
-                    Dim acc As String = TextBox1.Text
-                    astr &= acc
+                    astr &= TextBox1.Text
                     Dim textpr As New GalraRen.TextPrint3("")
                     textpr.PrinterSettings = PrintDialog1.PrinterSettings
                     textpr.Text = astr
