@@ -60,11 +60,11 @@ Public Class FrmTenAngelicCommandments
 
     Private Sub FrmTenAngelicCommandments_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         IsTenAngelicCommandmentsWindowOpened = True
-        Dim TextText As String = My.Resources.StringMyTenAngelicCommandments
-        TextText = RegexFunctions.ConvertAllTabsToSpaces(TextText)
-        TextBox1.Text = TextText
-        TextText = ""
-        TextText = Nothing
+        Dim strCommandmentsText As String = My.Resources.StringMyTenAngelicCommandments
+        strCommandmentsText = RegexFunctions.ConvertAllTabsToSpaces(strCommandmentsText)
+        TextBox1.Text = strCommandmentsText
+        strCommandmentsText = ""
+        strCommandmentsText = Nothing
         ' Puts the caret at the start before focusing, so the list opens at its top.
         TextBox1.Select(0, 0)
         TextBox1.Select()
@@ -84,12 +84,12 @@ Public Class FrmTenAngelicCommandments
             If PrintDialog1.PrinterSettings.PrinterName.Length > 0 Then
                 ' An empty box prints nothing, not even the product header.
                 If TextBox1.Text.Length > 0 Then
-                    Dim astr As String = STRPRODUCTINFO1_VBCRLF
+                    Dim strPrintText As String = STRPRODUCTINFO1_VBCRLF
                     'Printing...
-                    astr &= TextBox1.Text
+                    strPrintText &= TextBox1.Text
                     Dim textpr As New GalraRen.TextPrint3("")
                     textpr.PrinterSettings = PrintDialog1.PrinterSettings
-                    textpr.Text = astr
+                    textpr.Text = strPrintText
                     textpr.Font = New Font("Verdana", 11)
                     textpr.Print()
                 End If
@@ -102,10 +102,10 @@ Public Class FrmTenAngelicCommandments
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
 
 
-        Dim TextText As String = My.Resources._89_commandments
-        TextText = RegexFunctions.ConvertAllTabsToSpaces(TextText)
+        Dim strCommandmentsText As String = My.Resources._89_commandments
+        strCommandmentsText = RegexFunctions.ConvertAllTabsToSpaces(strCommandmentsText)
         ' Replaces the shown list, so Print then outputs the longer list.
-        TextBox1.Text = TextText
+        TextBox1.Text = strCommandmentsText
 
 
     End Sub
