@@ -55,15 +55,15 @@ Public Class ClassFormTarotShuffleStuff
     ''' </summary>
     Function LoadAllCardImages() As Integer
         Dim iStepCounter As Integer = 0
-        Dim img_back As Bitmap = Nothing
+        Dim imgCard As Bitmap = Nothing
         For iStepCounter = 0 To iTarotCardsLimit Step 1
-            img_back = TarotDecks.GetTarotDeckCardImageByCardNumber(iStepCounter)
-            If (img_back Is Nothing) Then
+            imgCard = TarotDecks.GetTarotDeckCardImageByCardNumber(iStepCounter)
+            If (imgCard Is Nothing) Then
                 'error when attempting image file reads
                 Return -1
             End If
 
-            CardBitmapsArrayList.Add(img_back)
+            CardBitmapsArrayList.Add(imgCard)
         Next
 
         If CardBitmapsArrayList.Count > 0 Then
@@ -82,7 +82,7 @@ Public Class ClassFormTarotShuffleStuff
     ''' it. The load result is ignored, so this returns 1 even after a failed load. A form that is
     ''' not FrmTarotShuffle throws InvalidCastException.
     ''' </summary>
-    Function initializeTarotViewerStuffClassInstance(ByVal inputparentForm As System.Windows.Forms.Form) As Integer
+    Function initializeTarotShuffleStuffClassInstance(ByVal inputparentForm As System.Windows.Forms.Form) As Integer
         If inputparentForm Is Nothing Then
             Return 0
         End If

@@ -241,15 +241,13 @@ Partial Public Class FormTarotViewerStuff
         If (cardsArray Is Nothing) Then Return 0
 
         Dim objTarotCard As TarotCard
-        Dim tempImagePicture As Bitmap
 
         For iCounter = 0 To iTarotCardsLimit - 1
 
             ' Create a new reference/pointer to the current tarot card
             objTarotCard = cardsArray.Item(iCounter)
 
-            tempImagePicture = TarotDecks.GetTarotDeckCover()
-            objTarotCard.Image = tempImagePicture
+            objTarotCard.Image = TarotDecks.GetTarotDeckCover()
             objTarotCard.SizeMode = PictureBoxSizeMode.StretchImage
 
         Next iCounter
@@ -764,7 +762,7 @@ Partial Public Class FormTarotViewerStuff
         ' Initiate a new card reference
         ObjTarotCard = cardsArray.Item(inputCardNumber)
 
-        ' Increment iTarotChosenCards by +1
+        ' Increment iSelectedCards by +1
         ' And set up variables for game, new card is true.
         iSelectedCards += 1
 
@@ -819,10 +817,10 @@ Partial Public Class FormTarotViewerStuff
         ObjTarotCard.Image = Nothing
         ObjTarotCard.Image = newImage
 
-        ' STEP #6 Place and Shift the card into the collection space
+        ' Place and Shift the card into the collection space
         ShiftCardToCardCollectionSpace(inputCardNumber, iSelectedCards)
 
-        ' STEP #7 Place/Position the LinkLabel into the card.
+        ' Place/Position the LinkLabel into the card.
         AddLinkLabelInCard(parentForm, ObjTarotCard)
 
         ' After Adjusting the Card Number
