@@ -873,17 +873,17 @@ myPeerGUID, STR_SEARCHKEYWORD, strKeyword)
         Dim fmsghash As String = ""
         Dim hashProvider As New System.Security.Cryptography.MD5CryptoServiceProvider
         hashProvider.Initialize()
-        Dim bytesflrdisplay123 As Byte()
+        Dim bytesHash As Byte()
         Try
-            bytesflrdisplay123 = hashProvider.ComputeHash(Text.Encoding.Default.GetBytes(data))
+            bytesHash = hashProvider.ComputeHash(Text.Encoding.Default.GetBytes(data))
         Catch exp As Exception
             Return ""
         End Try
-        For Each bolrdisplayarry In bytesflrdisplay123
+        For Each byteValue In bytesHash
             ' "x2" writes each byte as two lowercase hex digits, for example 0x0A as "0a". A hash
             ' is therefore always 32 characters, or "" if hashing failed. Input text is encoded
             ' with the system ANSI code page before hashing.
-            fmsghash &= bolrdisplayarry.ToString("x2")
+            fmsghash &= byteValue.ToString("x2")
         Next
         Return fmsghash
 
