@@ -6,10 +6,7 @@ Module modp2pfunctions1
 
     Public Function P2P_ConnectToServer() As Integer
 
-        Dim returnval As Integer = 0
-
-
-        Return returnval
+        Return 0
     End Function
 
     Public Function P2P_ConnectToRootServer() As Boolean
@@ -319,8 +316,7 @@ Module modp2pfunctions1
 #Region "Peer To Peer Base64 Encoding and Decoding"
 
     Public Function EncodeToBase64StringMSDN(ByVal bInput As Byte()) As String
-        Dim result As String = Convert.ToBase64String(bInput)
-        Return result
+        Return Convert.ToBase64String(bInput)
 
     End Function
 
