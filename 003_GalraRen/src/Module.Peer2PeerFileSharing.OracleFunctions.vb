@@ -10,7 +10,6 @@ Module modp2pfunctions1
     End Function
 
     Public Function P2P_ConnectToRootServer() As Boolean
-        Dim returnval As Boolean = False
         'start with setting up the variables
         Call setupIPVariables()
         If strActiveUserName.Length <= 0 Then
@@ -180,8 +179,6 @@ Module modp2pfunctions1
     ''' inserted as given, not URL-encoded.
     ''' </summary>
     Public Function BuildHttpPostString(ByVal ParamArray args() As String) As String
-        Dim argslen As Integer = args.Length
-        Dim localcount As Integer = 0
         Dim strfinalpost As String = ""
         Dim boolIsProp As Boolean = False
         For Each strThing In args
