@@ -62,7 +62,7 @@ Public Class FrmP2PExchange
     Public boolIsOnline As Boolean = False
 
     Private Sub BGWorkerConnectToCentralServer_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGWorkerConnectToCentralServer.DoWork
-        Dim ResetP2PConnectButton As New AddLogLineColoredSafe(AddressOf addLogLineColored)
+        Dim LogLineSafe As New AddLogLineColoredSafe(AddressOf addLogLineColored)
         Dim RTB_LogTextSafe As New AddLogLineSafe(AddressOf addLogLine)
         Dim DisableConnectButtonSafe As EnableConnectButtonSafe
         Dim EnableSearchButtonSafe As New EnableSearchControlsSafe(AddressOf EnableSearchControls)
@@ -85,7 +85,7 @@ Public Class FrmP2PExchange
         If (isThisLocalPortOpen(myDefaultPort) = False) Then
             'Port was unavailable/closed.
             Try
-                Me.Invoke(ResetP2PConnectButton, New Object() {"Error: Local Port was closed, please specify another Port Number and retry. Aborted.", Color.Red})
+                Me.Invoke(LogLineSafe, New Object() {"Error: Local Port was closed, please specify another Port Number and retry. Aborted.", Color.Red})
             Catch ex As Exception
             End Try
         Else
@@ -93,7 +93,7 @@ Public Class FrmP2PExchange
             ' Invoke marks the attempt as aborted so the session is torn down below.
             If (P2P_ConnectToRootServer() = False) Then
                 Try
-                    Me.Invoke(ResetP2PConnectButton, New Object() {"Error connecting to remote Central Server. Aborted.", Color.Red})
+                    Me.Invoke(LogLineSafe, New Object() {"Error connecting to remote Central Server. Aborted.", Color.Red})
                 Catch ex As Exception
                     boolAborting = True
                 End Try
@@ -105,7 +105,7 @@ Public Class FrmP2PExchange
                 End Try
             Else 'Success.
                 Try
-                    Me.Invoke(ResetP2PConnectButton, New Object() {"Successfully connected to remote Central Server.", Color.Green})
+                    Me.Invoke(LogLineSafe, New Object() {"Successfully connected to remote Central Server.", Color.Green})
                 Catch ex As Exception
                     boolAborting = True
                 End Try
