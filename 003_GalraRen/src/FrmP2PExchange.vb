@@ -1453,8 +1453,7 @@ LoopNext:
             Else
                 'Then, the intCurrentGroupsSet is either 1, 2, ...n and the group number is n.
                 intPointer = intCurrentGroupsSet * intGroupsLimitInSet * intFilesLimitInGroup
-                Dim tmp As Integer = intGroupNum * intFilesLimitInGroup
-                intPointer = intPointer + tmp
+                intPointer = intPointer + intGroupNum * intFilesLimitInGroup
                 upperLimit = intPointer + intFilesLimitInGroup - 1
 
                 For intPointer = intPointer To upperLimit
