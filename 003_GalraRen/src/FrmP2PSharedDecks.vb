@@ -61,16 +61,16 @@ Public Class FrmP2PSharedDecks
 
             ' This blocks the whole import once the current shared count has reached the limit.
             If sharedfilesArray.Count() >= intSharedFilesNumbersLimit Then
-                Dim tsmAddListViewFileSinglestr As String = "Error:- Only < " & intSharedFilesNumbersLimit & " > numbers of decks can be shared due to Database overpopulation issues. Cannot import new deck file. Please delete one or multiple shared deck files to make space for your new file, then retry."
-                MsgBox(tsmAddListViewFileSinglestr, MsgBoxStyle.Critical, "Only " & intSharedFilesNumbersLimit & " numbers of decks can be shared.")
+                Dim strMessage As String = "Error:- Only < " & intSharedFilesNumbersLimit & " > numbers of decks can be shared due to Database overpopulation issues. Cannot import new deck file. Please delete one or multiple shared deck files to make space for your new file, then retry."
+                MsgBox(strMessage, MsgBoxStyle.Critical, "Only " & intSharedFilesNumbersLimit & " numbers of decks can be shared.")
                 Exit Sub
             End If
 
             ' This only warns and does not abort. ImportFiles itself stops at the limit, so with
             ' a limit of 10, 2 decks shared and 12 files selected, only the first 8 are examined.
             If OpenFileDialog1.FileNames.Length + sharedfilesArray.Count() > intSharedFilesNumbersLimit Then
-                Dim tsmAddListViewFileSinglestr As String = "Only < " & intSharedFilesNumbersLimit & " > numbers of files can be shared due to Database overpopulation issues. Files exceeding this limit shall be simply discarded."
-                MsgBox(tsmAddListViewFileSinglestr, MsgBoxStyle.Exclamation, "Only " & intSharedFilesNumbersLimit & " numbers of files can be shared.")
+                Dim strMessage As String = "Only < " & intSharedFilesNumbersLimit & " > numbers of files can be shared due to Database overpopulation issues. Files exceeding this limit shall be simply discarded."
+                MsgBox(strMessage, MsgBoxStyle.Exclamation, "Only " & intSharedFilesNumbersLimit & " numbers of files can be shared.")
             End If
 
             Try
