@@ -129,7 +129,7 @@ Public Class FrmP2PDownloadedFiles
 
         Dim i As Integer = 0
         Dim iMax As Integer = LVDownloadedDecks.CheckedItems.Count
-        Dim filepath As String
+        Dim filename As String
 
         If iMax <= 0 Then
             Exit Sub
@@ -139,8 +139,8 @@ Public Class FrmP2PDownloadedFiles
             If LVDownloadedDecks.CheckedItems.Count = 0 Then
                 Exit While
             End If
-            filepath = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
-            DeleteDownloadedFile(filepath)
+            filename = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
+            DeleteDownloadedFile(filename)
             LVDownloadedDecks.CheckedItems(i).Remove()
             iMax -= 1
         End While
@@ -171,7 +171,7 @@ Public Class FrmP2PDownloadedFiles
 
         Dim i As Integer = 0
         Dim iMax As Integer = LVDownloadedDecks.CheckedItems.Count
-        Dim filepath As String
+        Dim filename As String
         If iMax <= 0 Then
             Exit Sub
         End If
@@ -182,8 +182,8 @@ Public Class FrmP2PDownloadedFiles
             If LVDownloadedDecks.CheckedItems.Count = 0 Then
                 Exit While
             End If
-            filepath = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
-            Dim filepathFrom As String = GetDownloadedFilesFolderPath() & filepath
+            filename = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
+            Dim filepathFrom As String = GetDownloadedFilesFolderPath() & filename
             CopyFileToFolder(filepathFrom, FolderBrowserDialog1.SelectedPath)
             iMax -= 1
             tmpFormProgressWindow.ProgressBar1.Increment(1)
@@ -203,7 +203,7 @@ Public Class FrmP2PDownloadedFiles
             End If
             Dim i As Integer = 0
             Dim iMax As Integer = LVDownloadedDecks.CheckedItems.Count
-            Dim filepath As String
+            Dim filename As String
             If iMax <= 0 Then
                 Exit Sub
             End If
@@ -217,8 +217,8 @@ Public Class FrmP2PDownloadedFiles
                 If LVDownloadedDecks.CheckedItems.Count = 0 Then
                     Exit While
                 End If
-                filepath = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
-                Dim filepathFrom As String = GetDownloadedFilesFolderPath() & filepath
+                filename = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
+                Dim filepathFrom As String = GetDownloadedFilesFolderPath() & filename
                 MoveFileToFolder(filepathFrom, GetSharedFilesFolderPath)
                 LVDownloadedDecks.CheckedItems(i).Checked = False
                 iMax -= 1
@@ -243,7 +243,7 @@ Public Class FrmP2PDownloadedFiles
         End If
         Dim i As Integer = 0
         Dim iMax As Integer = LVDownloadedDecks.CheckedItems.Count
-        Dim filepath As String
+        Dim filename As String
 
         If iMax <= 0 Then
             Exit Sub
@@ -261,8 +261,8 @@ Public Class FrmP2PDownloadedFiles
             If LVDownloadedDecks.CheckedItems.Count = 0 Then
                 Exit While
             End If
-            filepath = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
-            If ImportNewTarotDeckZipFile(GetDownloadedFilesFolderPath() & filepath) = 1 Then
+            filename = LVDownloadedDecks.CheckedItems(i).SubItems(0).Text
+            If ImportNewTarotDeckZipFile(GetDownloadedFilesFolderPath() & filename) = 1 Then
                 iInstalled += 1
             End If
 
