@@ -444,13 +444,13 @@ Public Class FrmP2PDownloadDeck
         End If
 
         ''decodify the image
-        Dim byteImage() As Byte = DecodeBase64StringMSDN(fullTarotDeckFileBase64String)
+        Dim byteFileData() As Byte = DecodeBase64StringMSDN(fullTarotDeckFileBase64String)
 
         ''save the file
         Dim strSaveFilename As String = GetLeafFileName(cFileToDownload.Filename)
         ' Only the last path segment of the name the peer reported is used. A name that yields
         ' nothing is handled like a failed save.
-        If Not String.IsNullOrEmpty(strSaveFilename) AndAlso SaveTarotDeckFileBytesToDownloadedFilesFolder(strSaveFilename, byteImage) = 1 Then
+        If Not String.IsNullOrEmpty(strSaveFilename) AndAlso SaveTarotDeckFileBytesToDownloadedFilesFolder(strSaveFilename, byteFileData) = 1 Then
             ''File save successfully!
             Try
                 Me.Invoke(addLogLineColoredDel, New Object() {"Successfully downloaded the Tarot Deck and saved it in the Downloaded files folder.", Color.Green})
