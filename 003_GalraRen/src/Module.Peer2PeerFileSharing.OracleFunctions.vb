@@ -6,14 +6,10 @@ Module modp2pfunctions1
 
     Public Function P2P_ConnectToServer() As Integer
 
-        Dim returnval As Integer = 0
-
-
-        Return returnval
+        Return 0
     End Function
 
     Public Function P2P_ConnectToRootServer() As Boolean
-        Dim returnval As Boolean = False
         'start with setting up the variables
         Call setupIPVariables()
         If strActiveUserName.Length <= 0 Then
@@ -183,8 +179,6 @@ Module modp2pfunctions1
     ''' inserted as given, not URL-encoded.
     ''' </summary>
     Public Function BuildHttpPostString(ByVal ParamArray args() As String) As String
-        Dim argslen As Integer = args.Length
-        Dim localcount As Integer = 0
         Dim strfinalpost As String = ""
         Dim boolIsProp As Boolean = False
         For Each strThing In args
@@ -319,8 +313,7 @@ Module modp2pfunctions1
 #Region "Peer To Peer Base64 Encoding and Decoding"
 
     Public Function EncodeToBase64StringMSDN(ByVal bInput As Byte()) As String
-        Dim result As String = Convert.ToBase64String(bInput)
-        Return result
+        Return Convert.ToBase64String(bInput)
 
     End Function
 
@@ -873,17 +866,17 @@ myPeerGUID, STR_SEARCHKEYWORD, strKeyword)
         Dim fmsghash As String = ""
         Dim hashProvider As New System.Security.Cryptography.MD5CryptoServiceProvider
         hashProvider.Initialize()
-        Dim bytesflrdisplay123 As Byte()
+        Dim bytesHash As Byte()
         Try
-            bytesflrdisplay123 = hashProvider.ComputeHash(Text.Encoding.Default.GetBytes(data))
+            bytesHash = hashProvider.ComputeHash(Text.Encoding.Default.GetBytes(data))
         Catch exp As Exception
             Return ""
         End Try
-        For Each bolrdisplayarry In bytesflrdisplay123
+        For Each byteValue In bytesHash
             ' "x2" writes each byte as two lowercase hex digits, for example 0x0A as "0a". A hash
             ' is therefore always 32 characters, or "" if hashing failed. Input text is encoded
             ' with the system ANSI code page before hashing.
-            fmsghash &= bolrdisplayarry.ToString("x2")
+            fmsghash &= byteValue.ToString("x2")
         Next
         Return fmsghash
 
