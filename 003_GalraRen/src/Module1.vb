@@ -39,21 +39,21 @@ Module Module1
 
     ''' <summary>
     ''' Same range as the two-argument Random (Lowerbound to Upperbound - 1), but it draws again
-    ''' until the value is not in numiggiArray. At least one value in the range must be left out of
+    ''' until the value is not in numExcludeArray. At least one value in the range must be left out of
     ''' the list, or the loop never ends.
     ''' </summary>
-    Public Function Random(ByVal Lowerbound As Long, ByVal Upperbound As Long, ByVal ParamArray numiggiArray() As Long) As Object
+    Public Function Random(ByVal Lowerbound As Long, ByVal Upperbound As Long, ByVal ParamArray numExcludeArray() As Long) As Object
         Dim genvalue As Long = 0
         Dim i As Integer = 0
 
         While 1 = 1
             Randomize()
             genvalue = Int((Upperbound - Lowerbound) * Rnd() + Lowerbound)
-            If numiggiArray Is Nothing Then
+            If numExcludeArray Is Nothing Then
                 Return genvalue
             End If
-            For i = 0 To numiggiArray.Length - 1
-                If genvalue = numiggiArray(i) Then
+            For i = 0 To numExcludeArray.Length - 1
+                If genvalue = numExcludeArray(i) Then
                     ' Continue While skips the Return below and draws a fresh number.
                     Continue While
                 End If
