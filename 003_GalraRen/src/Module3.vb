@@ -74,8 +74,7 @@ Module Module3
     ''' </summary>
     Function GetFileSize(ByVal MyFilePath As String) As Int64
         Dim MyFile As New System.IO.FileInfo(MyFilePath)
-        Dim FileSize As Int64 = MyFile.Length
-        GetFileSize = FileSize
+        GetFileSize = MyFile.Length
     End Function
 
     ''' <summary>
