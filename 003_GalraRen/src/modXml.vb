@@ -433,7 +433,7 @@ Module modXml
             'set the objXmlOneAndOnlyNodeIfAny to the specified element
             objXmlParentNode = objXmlRootNode.SelectSingleNode(STR_FILESPRIMARYTAGNAME)
             'Set return data to the InnerText
-            iFileCount = CInt(objXmlParentNode.ChildNodes.Count.ToString) 'get the maximum number of shared files records
+            iFileCount = objXmlParentNode.ChildNodes.Count 'get the maximum number of shared files records
             Return iFileCount
         Catch ex
             Debug.Print(ex.Message)
