@@ -219,7 +219,7 @@ Module TarotDecks
         ' sharedfilesGuidsArray and sharedfilesArray are parallel lists, and the same index refers
         ' to the same file. The first matching guid wins, and no match gives "".
         For Each vguid In sharedfilesGuidsArray
-            If CBool(vguid = strFileGuid) = True Then
+            If (vguid = strFileGuid) = True Then
                 strDeckZipFilename = CType(sharedfilesArray.Item(i), String)
                 Exit For
             End If
