@@ -82,7 +82,7 @@ Module TarotDecks
     ''' does not validate, the default deck folder under the base folder is used instead.
     ''' </summary>
     Public Function UseAValidTarotDeck(ByRef outdecktitle As String, ByRef outdeckfolder As String) As Integer
-        Dim strDeckCoverFilePath As String
+        Dim strValidDeckTitle As String
         Dim folderpath As String = GetTarotDeckBaseFolder()
         Dim strChosenTarotDeckfolder As String = ""
         ' Names ignore case, so this local hides the module's strChosenTarotDeckTitle; the module
@@ -107,8 +107,8 @@ Module TarotDecks
 
         ' When no deck is chosen, the folder checked here is still empty, so the default deck is
         ' used whenever this check gives back no title.
-        strDeckCoverFilePath = IsTarotDeckValid(strChosenTarotDeckfolder)
-        If strDeckCoverFilePath.Length <= 0 Then
+        strValidDeckTitle = IsTarotDeckValid(strChosenTarotDeckfolder)
+        If strValidDeckTitle.Length <= 0 Then
             strChosenTarotDeckfolder = folderpath & strDefaultTarotDeckFoldername
             strChosenTarotDeckfolder = AddPathSep(strChosenTarotDeckfolder)
             strChosenTarotDecktitle = strDefaultTarotDeckTitle
@@ -119,9 +119,9 @@ Module TarotDecks
                 TarotDecks.strChosenTarotDeckTitle = ""
                 isTarotDeckChosen = False
             End If
-            strDeckCoverFilePath = ""
-            strDeckCoverFilePath = IsTarotDeckValid(strChosenTarotDeckfolder)
-            If strDeckCoverFilePath.Length <= 0 Then
+            strValidDeckTitle = ""
+            strValidDeckTitle = IsTarotDeckValid(strChosenTarotDeckfolder)
+            If strValidDeckTitle.Length <= 0 Then
                 outdeckfolder = ""
                 outdecktitle = ""
                 Return -1
@@ -139,12 +139,12 @@ Module TarotDecks
 
         Dim result As Integer
         Dim folderpath As String = GetTarotDeckBaseFolder()
-        Dim strDeckCoverFilePath As String
+        Dim strCardImageFilePath As String
         Dim strChosenTarotDeckfolder As String = ""
         Dim strChosenTarotDecktitle As String = ""
         Dim strs() As String
 
-        strDeckCoverFilePath = ""
+        strCardImageFilePath = ""
 
         result = UseAValidTarotDeck(strChosenTarotDecktitle, strChosenTarotDeckfolder)
         If result = -1 Then
@@ -157,21 +157,21 @@ Module TarotDecks
         strs = Text.RegularExpressions.Regex.Split(inputCardName, "__")
         If strs.Length <= 1 Then Return Nothing
 
-        strDeckCoverFilePath = strChosenTarotDeckfolder & strs(1) & ".jpg"
-        If Not FileExists(strDeckCoverFilePath) Then
-            strDeckCoverFilePath = strChosenTarotDeckfolder & strs(1) & ".png"
-            If Not FileExists(strDeckCoverFilePath) Then
-                strDeckCoverFilePath = strChosenTarotDeckfolder & strs(1) & ".gif"
-                If Not FileExists(strDeckCoverFilePath) Then
-                    strDeckCoverFilePath = strChosenTarotDeckfolder & strs(1) & ".bmp"
-                    If Not FileExists(strDeckCoverFilePath) Then
+        strCardImageFilePath = strChosenTarotDeckfolder & strs(1) & ".jpg"
+        If Not FileExists(strCardImageFilePath) Then
+            strCardImageFilePath = strChosenTarotDeckfolder & strs(1) & ".png"
+            If Not FileExists(strCardImageFilePath) Then
+                strCardImageFilePath = strChosenTarotDeckfolder & strs(1) & ".gif"
+                If Not FileExists(strCardImageFilePath) Then
+                    strCardImageFilePath = strChosenTarotDeckfolder & strs(1) & ".bmp"
+                    If Not FileExists(strCardImageFilePath) Then
                         Return Nothing
                     End If
                 End If
             End If
         End If
 
-        tBitmap = New Bitmap(strDeckCoverFilePath)
+        tBitmap = New Bitmap(strCardImageFilePath)
 
         Return tBitmap
 
@@ -280,11 +280,11 @@ Module TarotDecks
 
         Dim result As Integer
         Dim folderpath As String = GetTarotDeckBaseFolder()
-        Dim strDeckCoverFilePath As String
+        Dim strCardImageFilePath As String
         Dim strChosenTarotDeckfolder As String = ""
         Dim strChosenTarotDecktitle As String = ""
 
-        strDeckCoverFilePath = ""
+        strCardImageFilePath = ""
 
         result = UseAValidTarotDeck(strChosenTarotDecktitle, strChosenTarotDeckfolder)
         If result = -1 Then
@@ -295,21 +295,21 @@ Module TarotDecks
 
 
         ' Extensions are tried in the order jpg, png, gif, bmp, and the first file found wins.
-        strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".jpg"
-        If Not FileExists(strDeckCoverFilePath) Then
-            strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".png"
-            If Not FileExists(strDeckCoverFilePath) Then
-                strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".gif"
-                If Not FileExists(strDeckCoverFilePath) Then
-                    strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".bmp"
-                    If Not FileExists(strDeckCoverFilePath) Then
+        strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".jpg"
+        If Not FileExists(strCardImageFilePath) Then
+            strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".png"
+            If Not FileExists(strCardImageFilePath) Then
+                strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".gif"
+                If Not FileExists(strCardImageFilePath) Then
+                    strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".bmp"
+                    If Not FileExists(strCardImageFilePath) Then
                         Return Nothing
                     End If
                 End If
             End If
         End If
 
-        tBitmap = New Bitmap(strDeckCoverFilePath)
+        tBitmap = New Bitmap(strCardImageFilePath)
 
         Return tBitmap
 
@@ -317,11 +317,11 @@ Module TarotDecks
     Public Function GetTarotDeckCardImageFilePathByCardNumber(ByVal inputCardNumber As Integer) As String
         Dim result As Integer
         Dim folderpath As String = GetTarotDeckBaseFolder()
-        Dim strDeckCoverFilePath As String
+        Dim strCardImageFilePath As String
         Dim strChosenTarotDeckfolder As String = ""
         Dim strChosenTarotDecktitle As String = ""
 
-        strDeckCoverFilePath = ""
+        strCardImageFilePath = ""
 
         result = UseAValidTarotDeck(strChosenTarotDecktitle, strChosenTarotDeckfolder)
         If result = -1 Then
@@ -333,14 +333,14 @@ Module TarotDecks
         If inputCardNumber < 0 Then Return Nothing
 
 
-        strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".jpg"
-        If Not FileExists(strDeckCoverFilePath) Then
-            strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".png"
-            If Not FileExists(strDeckCoverFilePath) Then
-                strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".gif"
-                If Not FileExists(strDeckCoverFilePath) Then
-                    strDeckCoverFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".bmp"
-                    If Not FileExists(strDeckCoverFilePath) Then
+        strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".jpg"
+        If Not FileExists(strCardImageFilePath) Then
+            strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".png"
+            If Not FileExists(strCardImageFilePath) Then
+                strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".gif"
+                If Not FileExists(strCardImageFilePath) Then
+                    strCardImageFilePath = strChosenTarotDeckfolder & inputCardNumber.ToString("D2") & ".bmp"
+                    If Not FileExists(strCardImageFilePath) Then
                         Return ""
                     End If
                 End If
@@ -348,7 +348,7 @@ Module TarotDecks
         End If
 
 
-        Return strDeckCoverFilePath
+        Return strCardImageFilePath
 
     End Function
     Public Function SetTarotDeckOnApplication(ByVal strTarotDeckTitle As String, ByVal strTarotDeckFoldername As String) As Integer
