@@ -147,15 +147,15 @@ Module Simple_Tarot_MDB
 
         CardNumber = CInt(Random(1, 7))
 
-        Dim strCardTitle As String = ""
+        Dim strCardReading As String = ""
         Try
 
             ' The column name is built from the number. For example, a CardNumber of 3 reads the
             ' SHORTREADING3 column.
-            strCardTitle = rstMstRecordset.Fields("SHORTREADING" & CardNumber).Value
+            strCardReading = rstMstRecordset.Fields("SHORTREADING" & CardNumber).Value
 
         Catch ex As Exception
-            strCardTitle = "An error occured while getting values from Quarodor's database! It looks that the fetching from the database didn't worked. If this becomes a serious error, please reinstall the application or contact Mr. Pelvivia at: support@tarot-help.example"
+            strCardReading = "An error occured while getting values from Quarodor's database! It looks that the fetching from the database didn't worked. If this becomes a serious error, please reinstall the application or contact Mr. Pelvivia at: support@tarot-help.example"
         End Try
 
 
@@ -168,13 +168,13 @@ Module Simple_Tarot_MDB
         Catch ex As Exception
         End Try
 
-        If strCardTitle.Length > 0 Then
+        If strCardReading.Length > 0 Then
 
             ' The footer is appended to any non-empty text, including the error message set in the
             ' Catch above.
-            strCardTitle += ControlChars.NewLine & ControlChars.NewLine & "WeldaVio Quarodor Oracle and Tarot - Copyright(c) 2010-2011, Oracle Pelvivia." & ControlChars.NewLine
+            strCardReading += ControlChars.NewLine & ControlChars.NewLine & "WeldaVio Quarodor Oracle and Tarot - Copyright(c) 2010-2011, Oracle Pelvivia." & ControlChars.NewLine
 
-            Return strCardTitle
+            Return strCardReading
         End If
 
         ' The literal text "NULL" is returned, not Nothing, so callers must compare against that
@@ -188,7 +188,7 @@ Module Simple_Tarot_MDB
     ''' the parse fails. Otherwise it returns the row count, which may be 0.
     ''' </summary>
     Public Function GetTotalAnswersForOracleFromDB() As Integer
-        Dim CardNumber As Integer = 0
+        Dim iTotalAnswers As Integer = 0
 
         If VerifyConnectionString().Length <= 0 Then
 
@@ -219,7 +219,7 @@ Module Simple_Tarot_MDB
         Try
             ' The count arrives as a field value and is parsed to Integer. Any parse failure is
             ' reported as -2.
-            CardNumber = Integer.Parse(rstMstRecordset.Fields("totalanswers").Value)
+            iTotalAnswers = Integer.Parse(rstMstRecordset.Fields("totalanswers").Value)
         Catch ex As Exception
             cn.Close()
             Return -2
@@ -236,7 +236,7 @@ Module Simple_Tarot_MDB
         Catch ex As Exception
         End Try
 
-        Return CardNumber
+        Return iTotalAnswers
 
     End Function
 
@@ -271,13 +271,13 @@ Module Simple_Tarot_MDB
             Exit Function
         End Try
 
-        Dim strCardTitle As String = ""
+        Dim strOracleAnswer As String = ""
         Try
 
-            strCardTitle = rstMstRecordset.Fields("OracleAnswer").Value
+            strOracleAnswer = rstMstRecordset.Fields("OracleAnswer").Value
 
         Catch ex As Exception
-            strCardTitle = "An error occured while getting values from fetched fields. It looks that the fetching from the database didn't worked. If this becomes a serious error, please reinstall the application or contact Mr. Pelvivia at: support@tarot-help.example"
+            strOracleAnswer = "An error occured while getting values from fetched fields. It looks that the fetching from the database didn't worked. If this becomes a serious error, please reinstall the application or contact Mr. Pelvivia at: support@tarot-help.example"
         End Try
 
         Try
@@ -289,8 +289,8 @@ Module Simple_Tarot_MDB
         Catch ex As Exception
         End Try
 
-        If strCardTitle.Length > 0 Then
-            Return strCardTitle
+        If strOracleAnswer.Length > 0 Then
+            Return strOracleAnswer
         Else
 
             Return "NULL"
