@@ -135,10 +135,10 @@ Public Class FrmMain
             ' about 100 entries.
             If TxtLines.Lines.Length > 200 Then TxtLines.Clear()
 
-            Dim longNumber As Long
+            Dim lngOldTextLength As Long
             ' This is read before the append, so it marks where the new text begins. After the
             ' clear at 200 lines it is 0.
-            longNumber = TxtLines.TextLength
+            lngOldTextLength = TxtLines.TextLength
 
             TxtLines.Text = TxtLines.Text + vbCrLf & vbCrLf & ValTextString
 
@@ -148,7 +148,7 @@ Public Class FrmMain
             ' RichTextBox keeps each line break as one character, so the two breaks appended above
             ' take 2 positions, not 4. With TextLength 10 before the append, the new text is
             ' selected from position 12.
-            TxtLines.Select(longNumber + 2, ValTextString.Length)
+            TxtLines.Select(lngOldTextLength + 2, ValTextString.Length)
             TxtLines.SelectionColor = System.Drawing.Color.Brown
 
         End If
