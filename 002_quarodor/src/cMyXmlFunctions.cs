@@ -138,7 +138,7 @@ namespace quarodor
 
             // A null strXmlInput throws here, before the length check below is reached, because
             // the StringBuilder is built from it first.
-            if (quarodor.cMyXmlFunctions.Xml_IsValidXmlString(new StringBuilder(strXmlInput)) == false)   return "";
+            if (quarodor.cMyXmlFunctions.Xml_IsValidXmlString(strbReturn) == false)   return "";
 
             if (strXmlInput.Length <= 0)
                 return "";
